@@ -1,0 +1,338 @@
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Reads the selected formula's row from tbMain and resolves its comma-separated unit IDs to
+    ''' names. It then opens frmFormulaDisp1 with a labelled field for each input and result the
+    ''' formula uses.
+    ''' </summary>
+    Private Sub formdisd2()
+        Dim lblid As String
+        Dim g0 As String
+        flap11 = 1
+        ' Any error lands in the empty Catch and is discarded. This includes a missing tbMain row
+        ' and CLng on a non-numeric token. The calculation form may already be showing with only
+        ' some fields filled.
+        Try
+            ' Both checks run before any database work, so nothing opens when no item or group is
+            ' selected.
+            If Len(lblDisplay.Text) = 0 Then
+                MsgBox("No Items Selected", 0, "EngCalc - Northwind Labs")
+                Exit Sub
+            End If
+            If (Len(Trim(cbGroup.Text)) = 0) Then
+                MsgBox("Group is not Selected", 1, "EngCalc - Northwind Labs")
+                Exit Sub
+            End If
+            strUnitsCSV = ""
+            Dim charPos As Integer
+            strformName = "a"
+            rec1 = New InTheHand.AdoceNet.Recordset
+            ' Doubling single quotes stops an apostrophe in value from ending the SQL string
+            ' literal.
+            rec1.Open("select * from tbMain where ID =  '" & Replace(CStr(value), "'", "''") & "'", con)
+            strUnitsCSV = rec1.Fields(37).Value
+            charPos = 1
+            Z = 0
+            strUnitsCSV = strUnitsCSV
+            ' Each token ends at a comma and fills the next slot Z in order. For example,
+            ' "3,9999,5," puts unit 3's name in slot 0, leaves slot 1 as it is, puts unit 5's name
+            ' in slot 2, and ends with Z = 3. Text after the last comma is never stored, so the
+            ' list must end with a comma.
+            Do While charPos <= Len(Trim(strUnitsCSV))
+                g0 = Mid(strUnitsCSV, charPos, 1)
+                Select Case g0
+                    Case ","
+                        ' "9999" reserves a slot without a unit lookup, which keeps later units
+                        ' lined up with their positions.
+                        If (lblid = "9999") Then
+                            Z = Z + 1
+                            charPos = charPos + 1
+                            lblid = ""
+                        Else
+                            ' CLng throws on a token that is not a number, and control jumps
+                            ' straight to the Catch.
+                            arrUnitID(Z) = CLng(lblid)
+                            rec2 = New InTheHand.AdoceNet.Recordset
+                            rec2.Open("Select UID,UName from tbUnits where UID = '" & lblid & "' ", con)
+                            arrUnitName(Z) = rec2.Fields(1).Value
+                            Z = Z + 1
+                            charPos = charPos + 1
+                            lblid = ""
+                        End If
+                    Case Else
+                        lblid = lblid + Mid(strUnitsCSV, charPos, 1)
+                        charPos = charPos + 1
+                End Select
+            Loop
+            ' The form is shown before its fields are set, so every label, box and visibility
+            ' change below applies to a screen that is already open.
+            Dim xx As New frmFormulaDisp1
+            xx.Show()
+            rec3 = New InTheHand.AdoceNet.Recordset
+            rec3.Open("Select * from tbMain where ID = '" & Replace(CStr(value), "'", "''") & "'", con)
+            Dim bunit As Integer
+            ' Field 3 is the slot in arrUnitName where the result units begin. Inputs use slots 0
+            ' to 7 by position, so with bunit = 4, result 1 takes the unit in slot 4 and result 2
+            ' the unit in slot 5.
+            bunit = rec3.Fields(3).Value
+            strformName = "b"
+            lngColNo = 0
+            xx.lblTitle.Text = rec3.Fields(2).Value
+
+            xx.Label1.Text = rec3.Fields(2).Value
+            ' x is 351 only when field 3 is 3 or less. Every larger value gives 117.
+            If rec3.Fields(3).Value <= 3 Then
+                x = 351
+            Else
+                If rec3.Fields(3).Value <= 6 Then
+                    x = 117
+                Else
+                    x = 117
+                End If
+            End If
+            ' Every slot is hidden and emptied first. Only the slots the formula names are then
+            ' turned back on, so no control keeps its designer state.
+            xx.txtValues1.Visible = False
+            xx.txtValues2.Visible = False
+            xx.txtValues3.Visible = False
+            xx.txtValues4.Visible = False
+            xx.txtValues5.Visible = False
+            xx.txtValues6.Visible = False
+            xx.txtValues7.Visible = False
+            xx.txtValues8.Visible = False
+            xx.lblValues1.Visible = False
+            xx.lblValues2.Visible = False
+            xx.lblValues3.Visible = False
+            xx.lblValues4.Visible = False
+            xx.lblValues5.Visible = False
+            xx.lblValues6.Visible = False
+            xx.lblValues7.Visible = False
+            xx.lblValues8.Visible = False
+            xx.txtValOP1.Visible = False
+            xx.txtValOP2.Visible = False
+            xx.txtValOP3.Visible = False
+            xx.txtValOP4.Visible = False
+            xx.txtValOP5.Visible = False
+            xx.txtValOP6.Visible = False
+            xx.txtValOP7.Visible = False
+            xx.txtValOP8.Visible = False
+            xx.bunit1.Visible = False
+            xx.bunit2.Visible = False
+            xx.bunit3.Visible = False
+            xx.bunit4.Visible = False
+            xx.bunit5.Visible = False
+            xx.bunit6.Visible = False
+            xx.bunit7.Visible = False
+            xx.bunit8.Visible = False
+            xx.lblValO1.Visible = False
+            xx.lblValO2.Visible = False
+            xx.lblValO3.Visible = False
+            xx.lblValO4.Visible = False
+            xx.lblValO5.Visible = False
+            xx.lblValO6.Visible = False
+            xx.lblValO7.Visible = False
+            xx.lblValO8.Visible = False
+            xx.txtValues1.Text = ""
+            xx.txtValues2.Text = ""
+            xx.txtValues3.Text = ""
+            xx.txtValues4.Text = ""
+            xx.txtValues5.Text = ""
+            xx.txtValues6.Text = ""
+            xx.txtValues7.Text = ""
+            xx.txtValues8.Text = ""
+            xx.txtValOP1.Text = ""
+            xx.txtValOP2.Text = ""
+            xx.txtValOP3.Text = ""
+            xx.txtValOP4.Text = ""
+            xx.txtValOP5.Text = ""
+            xx.txtValOP6.Text = ""
+            xx.txtValOP7.Text = ""
+            xx.txtValOP8.Text = ""
+            xx.lblValO1.Text = ""
+            xx.lblValO2.Text = ""
+            xx.lblValO3.Text = ""
+            xx.lblValO4.Text = ""
+            xx.lblValO5.Text = ""
+            xx.lblValO6.Text = ""
+            xx.lblValO7.Text = ""
+            xx.lblValO8.Text = ""
+            xx.lblValues1.Text = ""
+            xx.lblValues2.Text = ""
+            xx.lblValues3.Text = ""
+            xx.lblValues4.Text = ""
+            xx.lblValues5.Text = ""
+            xx.lblValues6.Text = ""
+            xx.lblValues7.Text = ""
+            xx.lblValues8.Text = ""
+            I = 0
+            ' A name of "0" marks an unused input slot, which stays hidden. Input n is labelled
+            ' with the unit in arrUnitName(n - 1).
+            If rec3.Fields(5).Value.ToString <> "0" Then
+                If Not (rec3.Fields(5).Value.ToString = Nothing) Or Not (rec3.Fields(5).Value.ToString = "0") Then
+                    ' A trimmed name of 26 to 49 characters gets a 28-pixel label. Shorter and
+                    ' longer names keep the designer height.
+                    If Len(Trim(CStr(rec3.Fields(5).Value))) > 25 And Len(Trim(CStr(rec3.Fields(5).Value))) < 50 Then
+                        xx.lblValues1.Height = 28
+                    End If
+                    xx.lblValues1.Text = rec3.Fields(5).Value & " (" & arrUnitName(0) & ")"
+                    xx.lblValues1.Visible = True
+                    xx.txtValues1.Visible = True
+                    xx.bunit1.Visible = True
+                End If
+            End If
+            If rec3.Fields(6).Value.ToString <> "0" Then
+                If Not (rec3.Fields(6).Value.ToString = Nothing) Or Not (rec3.Fields(6).Value.ToString = "0") Then
+                    If Len(Trim(CStr(rec3.Fields(6).Value))) > 25 And Len(Trim(CStr(rec3.Fields(6).Value))) < 50 Then
+                        xx.lblValues2.Height = 28
+                    End If
+                    xx.lblValues2.Text = rec3.Fields(6).Value & " (" & arrUnitName(1) & ")"
+                    xx.lblValues2.Visible = True
+                    xx.txtValues2.Visible = True
+                    xx.bunit2.Visible = True
+                End If
+            End If
+            If rec3.Fields(7).Value.ToString <> "0" Then
+                If Not (rec3.Fields(7).Value.ToString = Nothing) Or Not (rec3.Fields(7).Value.ToString = "0") Then
+                    If Len(Trim(CStr(rec3.Fields(7).Value))) > 25 And Len(Trim(CStr(rec3.Fields(7).Value))) < 50 Then
+                        xx.lblValues3.Height = 28
+                    End If
+                    xx.lblValues3.Text = rec3.Fields(7).Value & " (" & arrUnitName(2) & ")"
+                    xx.lblValues3.Visible = True
+                    xx.txtValues3.Visible = True
+                    xx.bunit3.Visible = True
+                End If
+            End If
+            If rec3.Fields(8).Value.ToString <> "0" Then
+                If Not (rec3.Fields(8).Value.ToString = Nothing) Or Not (rec3.Fields(8).Value.ToString = "0") Then
+                    If Len(Trim(CStr(rec3.Fields(8).Value))) > 25 And Len(Trim(CStr(rec3.Fields(8).Value))) < 50 Then
+                        xx.lblValues4.Height = 28
+                    End If
+                    xx.lblValues4.Text = rec3.Fields(8).Value & " (" & arrUnitName(3) & ")"
+                    xx.lblValues4.Visible = True
+                    xx.txtValues4.Visible = True
+                    xx.bunit4.Visible = True
+                End If
+            End If
+            If rec3.Fields(9).Value.ToString <> "0" Then
+                If Not (rec3.Fields(9).Value.ToString = Nothing) Or Not (rec3.Fields(9).Value.ToString = "0") Then
+                    If Len(Trim(CStr(rec3.Fields(9).Value))) > 25 And Len(Trim(CStr(rec3.Fields(9).Value))) < 50 Then
+                        xx.lblValues5.Height = 28
+                    End If
+                    xx.lblValues5.Text = rec3.Fields(9).Value & " (" & arrUnitName(4) & ")"
+                    xx.lblValues5.Visible = True
+                    xx.txtValues5.Visible = True
+                    xx.bunit5.Visible = True
+                End If
+            End If
+            If rec3.Fields(10).Value.ToString <> "0" Then
+                If Not (rec3.Fields(10).Value.ToString = Nothing) Or Not (rec3.Fields(10).Value.ToString = "0") Then
+                    xx.lblValues6.Text = rec3.Fields(10).Value & " (" & arrUnitName(5) & ")"
+                    xx.lblValues6.Visible = True
+                    xx.txtValues6.Visible = True
+                    xx.bunit6.Visible = True
+                End If
+            End If
+            If rec3.Fields(11).Value.ToString <> "0" Then
+                If Not (rec3.Fields(11).Value.ToString = Nothing) Or Not (rec3.Fields(11).Value.ToString = "0") Then
+                    If Len(Trim(CStr(rec3.Fields(11).Value))) > 25 And Len(Trim(CStr(rec3.Fields(11).Value))) < 50 Then
+                        xx.lblValues7.Height = 28
+                    End If
+                    xx.lblValues7.Text = rec3.Fields(11).Value & " (" & arrUnitName(6) & ")"
+                    xx.lblValues7.Visible = True
+                    xx.txtValues7.Visible = True
+                    xx.bunit7.Visible = True
+                End If
+            End If
+            If rec3.Fields(12).Value.ToString <> "0" Then
+                If Not (rec3.Fields(12).Value.ToString = Nothing) Or Not (rec3.Fields(12).Value.ToString = "0") Then
+                    If Len(Trim(CStr(rec3.Fields(12).Value))) > 25 And Len(Trim(CStr(rec3.Fields(12).Value))) < 50 Then
+                        xx.lblValues8.Height = 28
+                    End If
+                    xx.lblValues8.Text = rec3.Fields(12).Value & " (" & arrUnitName(7) & ")"
+                    xx.lblValues8.Visible = True
+                    xx.txtValues8.Visible = True
+                    xx.bunit8.Visible = True
+                End If
+            End If
+            '''''Result
+            If rec3.Fields(21).Value.ToString <> "0" Then
+                If Not (rec3.Fields(21).Value.ToString = Nothing) Or Not (rec3.Fields(21).Value.ToString = "0") Then
+                    ' Result n takes arrUnitName(bunit + n - 1). Result rows show no bunit
+                    ' control, unlike input rows.
+                    xx.lblValO1.Text = rec3.Fields(21).Value & " (" & arrUnitName(bunit) & ")"
+                    xx.lblValO1.Visible = True
+                    xx.txtValOP1.Visible = True
+                End If
+            End If
+            If rec3.Fields(22).Value.ToString <> "0" Then
+                If Not (rec3.Fields(22).Value.ToString = Nothing) Or Not (rec3.Fields(22).Value.ToString = "0") Then
+                    xx.lblValO2.Text = rec3.Fields(22).Value & " (" & arrUnitName(bunit + 1) & ")"
+                    xx.lblValO2.Visible = True
+                    xx.txtValOP2.Visible = True
+                End If
+            End If
+            If rec3.Fields(23).Value.ToString <> "0" Then
+                If Not (rec3.Fields(23).Value.ToString = Nothing) Or Not (rec3.Fields(23).Value.ToString = "0") Then
+                    xx.lblValO3.Text = rec3.Fields(23).Value & " (" & arrUnitName(bunit + 2) & ")"
+                    xx.lblValO3.Visible = True
+                    xx.txtValOP3.Visible = True
+                End If
+            End If
+            If rec3.Fields(24).Value.ToString <> "0" Then
+                If Not (rec3.Fields(24).Value.ToString = Nothing) Or Not (rec3.Fields(24).Value.ToString = "0") Then
+                    xx.lblValO4.Text = rec3.Fields(24).Value & " (" & arrUnitName(bunit + 3) & ")"
+                    xx.lblValO4.Visible = True
+                    xx.txtValOP4.Visible = True
+                End If
+            End If
+            If rec3.Fields(25).Value.ToString <> "0" Then
+                If Not (rec3.Fields(25).Value.ToString = Nothing) Or Not (rec3.Fields(25).Value.ToString = "0") Then
+                    xx.lblValO5.Text = rec3.Fields(25).Value & " (" & arrUnitName(bunit + 4) & ")"
+                    xx.lblValO5.Visible = True
+                    xx.txtValOP5.Visible = True
+                End If
+            End If
+            If rec3.Fields(26).Value.ToString <> "0" Then
+                If Not (rec3.Fields(26).Value.ToString = Nothing) Or Not (rec3.Fields(26).Value.ToString = "0") Then
+                    xx.lblValO6.Text = rec3.Fields(26).Value & " (" & arrUnitName(bunit + 5) & ")"
+                    xx.lblValO6.Visible = True
+                    xx.txtValOP6.Visible = True
+                End If
+            End If
+            If rec3.Fields(27).Value.ToString <> "0" Then
+                If Not (rec3.Fields(27).Value.ToString = Nothing) Or Not (rec3.Fields(27).Value.ToString = "0") Then
+                    xx.lblValO7.Text = rec3.Fields(27).Value & " (" & arrUnitName(bunit + 6) & ")"
+                    xx.lblValO7.Visible = True
+                    xx.txtValOP7.Visible = True
+                End If
+            End If
+            If rec3.Fields(28).Value.ToString <> "0" Then
+                If Not (rec3.Fields(28).Value.ToString = Nothing) Or Not (rec3.Fields(28).Value.ToString = "0") Then
+                    xx.lblValO8.Text = rec3.Fields(28).Value & " (" & arrUnitName(bunit + 7) & ")"
+                    xx.lblValO8.Visible = True
+                    xx.txtValOP8.Visible = True
+                End If
+            End If
+            ' Slots 0 to 16 are reset, so the next formula starts without the unit names and IDs
+            ' parsed here. This runs only if nothing above threw.
+            For Z = 0 To 16
+                arrUnitName(Z) = Nothing
+                arrUnitID(Z) = 0
+            Next Z
+            ' The shared connection is closed on every successful call, so the next query needs
+            ' con reopened first.
+            rec1.Close()
+            con.Close()
+            rec4.Close()
+            rec2.Close()
+            rec3.Close()
+            rec5.Close()
+            rec6.Close()
+
+        Catch
+
+        End Try
+
+    End Sub
+End Class
