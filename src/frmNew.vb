@@ -299,30 +299,6 @@ Public Class frmNew
         frmHelp.Show()
 
     End Sub
-    ''' <summary>
-    ''' Returns the mapped ID for the listed values and the input unchanged for every other value.
-    ''' </summary>
-    Public Function SID(ByVal strUID As String) As String
-        If strUID = "1040" Or strUID = "1111" Then
-            Return "1015"
-
-        ElseIf strUID = "1109" Or strUID = "1012" Then
-            Return "1020"
-
-        ElseIf strUID = "1023" Or strUID = "1024" Or strUID = "1056" Or strUID = "1064" Or strUID = "1141" Then
-            Return "1021"
-
-        ElseIf strUID = "1127" Then
-            Return "1114"
-
-        ElseIf strUID = "1090" Then
-            Return "1022"
-        Else
-            Return strUID
-        End If
-
-    End Function
-
 
 #Region "Add Property/Unit/Group"
     ''' <summary>
@@ -369,7 +345,7 @@ Public Class frmNew
             ' day 5 at 14:07:09 this is "15" & "17" & "24" & "19" = "15172419". The same string
             ' comes back for any add on the same day of the month at the same hour, minute and
             ' second.
-            strID = CStr(Day(Date.Today) + 10) & (CStr(Minute(Date.Now) + 10)) & (CStr(Hour(Date.Now) + 10)) & (CStr(Second(Date.Now) + 10))
+            strID = CStr(DateAndTime.Day(Date.Today) + 10) & (CStr(Minute(Date.Now) + 10)) & (CStr(Hour(Date.Now) + 10)) & (CStr(Second(Date.Now) + 10))
 
             '--------------------------- ADD TO DB ----------------------
             rec1 = New InTheHand.AdoceNet.Recordset
@@ -467,7 +443,7 @@ Public Class frmNew
             rec1.Open("Select * from tbUnits", con, 3, 1)
             rec1.AddNew()
 
-            strID = CStr(Day(Date.Today) + 10) & (CStr(Minute(Date.Now) + 10)) & (CStr(Hour(Date.Now) + 10)) & (CStr(Second(Date.Now) + 10))
+            strID = CStr(DateAndTime.Day(Date.Today) + 10) & (CStr(Minute(Date.Now) + 10)) & (CStr(Hour(Date.Now) + 10)) & (CStr(Second(Date.Now) + 10))
 
             rec1.Fields(0).Value = strID
             rec1.Fields(1).Value = txtValue.Text
