@@ -78,7 +78,7 @@ Partial Public Class frmMain
         i.Show()
     End Sub
 
-    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
         flap11 = "1"
         Dim i As New frmNew
         i.Show()
@@ -128,13 +128,13 @@ Partial Public Class frmMain
 
 
                 rec2.Open("select * from tbMain where Title ='" & Replace(Trim(as2), "'", "''") & "'", con)
-                value = rec2.Fields(0).Value
+                If Not rec2.EOF Then value = rec2.Fields(0).Value
                 rec2.Close()
             End If
 
         Else
             rec2.Open("select * from tbMain where Title ='" & Replace(Trim(as2), "'", "''") & "'", con)
-            value = rec2.Fields(0).Value
+            If Not rec2.EOF Then value = rec2.Fields(0).Value
             rec2.Close()
         End If
 

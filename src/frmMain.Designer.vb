@@ -11,6 +11,7 @@ Partial Public Class frmMain
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents cbGroup As System.Windows.Forms.ComboBox
     Friend WithEvents cmdLaunch As System.Windows.Forms.Button
@@ -33,6 +34,7 @@ Partial Public Class frmMain
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.MenuItem2 = New System.Windows.Forms.MenuItem
         Me.MenuItem10 = New System.Windows.Forms.MenuItem
+        Me.MenuItem9 = New System.Windows.Forms.MenuItem
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.cbGroup = New System.Windows.Forms.ComboBox
         Me.cmdLaunch = New System.Windows.Forms.Button
@@ -61,8 +63,10 @@ Partial Public Class frmMain
         Me.Panel1.Location = New System.Drawing.Point(-11, 238)
         Me.Panel1.Size = New System.Drawing.Size(262, 3)
         Me.MenuItem2.MenuItems.Add(Me.MenuItem10)
+        Me.MenuItem2.MenuItems.Add(Me.MenuItem9)
         Me.MenuItem2.Text = "Tools |"
         Me.MenuItem10.Text = "Options"
+        Me.MenuItem9.Text = "New Values"
         Me.PictureBox1.Image = CType(resources.GetObject("PictureBox1.Image"), System.Drawing.Image)
         Me.PictureBox1.Location = New System.Drawing.Point(8, 6)
         Me.PictureBox1.Size = New System.Drawing.Size(60, 52)
