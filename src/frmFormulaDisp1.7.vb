@@ -17,7 +17,7 @@ Partial Public Class frmFormulaDisp1
     Dim operation As Integer
     Dim ch As String
     Dim a
-    Dim b As String
+    Dim b
 
     ' A statement that raises an error is skipped, and evaluation continues.
     On Error Resume Next

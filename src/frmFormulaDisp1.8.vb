@@ -9,7 +9,7 @@ Imports EngCalc.Utility
 Partial Public Class frmFormulaDisp1
     Inherits System.Windows.Forms.Form
 
-    Private Function Token(ByVal expr As String, ByVal pos As Integer)
+    Private Function Token(ByVal expr As String, ByRef pos As Integer)
         Dim ch As String
         Do While Not pos > Len(expr)
             ch = Mid(expr, pos, 1)

@@ -36,7 +36,7 @@ Partial Public Class frmFormulaDisp1
 
     Private Sub txtValOP7_GotFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtValOP7.GotFocus
         If Len(txtValOP7.Text) > 0 Then
-            lblTitle.Text = lblValO6.Text & " = " & txtValOP7.Text
+            lblTitle.Text = lblValO7.Text & " = " & txtValOP7.Text
             txtValOP7.Focus()
         End If
     End Sub

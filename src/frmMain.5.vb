@@ -300,7 +300,6 @@ Partial Public Class frmMain
                 arrUnitID(Z) = Nothing
             Next
             rec1.Close()
-            con.Close()
             rec4.Close()
             rec2.Close()
             rec3.Close()

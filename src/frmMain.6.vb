@@ -320,10 +320,7 @@ Partial Public Class frmMain
                 arrUnitName(Z) = Nothing
                 arrUnitID(Z) = 0
             Next Z
-            ' The shared connection is closed on every successful call, so the next query needs
-            ' con reopened first.
             rec1.Close()
-            con.Close()
             rec4.Close()
             rec2.Close()
             rec3.Close()

@@ -161,7 +161,7 @@ Public Class FrmConstperiodic
 
     ''' <summary>
     ''' In mode 1, each value list drives cbochem and its siblings through method1. In any other
-    ''' mode it drives cbotype and its siblings through method. The cboval1 to cboval12 handlers
+    ''' mode it drives cbotype and its siblings through method. The cboval1 to cboval13 handlers
     ''' follow the same pattern.
     ''' </summary>
     Private Sub cboval0_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboval0.SelectedIndexChanged
@@ -399,7 +399,7 @@ Public Class FrmConstperiodic
     End Sub
 
     ''' <summary>
-    ''' Same as method1, but it drives cbotype instead of cbochem, and cboval0 to cboval12 from
+    ''' Same as method1, but it drives cbotype instead of cbochem, and cboval0 to cboval13 from
     ''' count. The same rules apply for -1 and for an index out of range.
     ''' </summary>
     Private Sub method()
@@ -418,6 +418,7 @@ Public Class FrmConstperiodic
             cboval10.SelectedIndex = CInt(count)
             cboval11.SelectedIndex = CInt(count)
             cboval12.SelectedIndex = CInt(count)
+            cboval13.SelectedIndex = CInt(count)
         Catch
 
         End Try
@@ -517,7 +518,13 @@ Public Class FrmConstperiodic
             Catch
 
             End Try
+        Else
+            Try
+                count = Me.cboval13.SelectedIndex.ToString
+                method()
+            Catch
 
+            End Try
         End If
     End Sub
 
