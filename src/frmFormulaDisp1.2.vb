@@ -288,6 +288,7 @@ Partial Public Class frmFormulaDisp1
         Me.IList4.Images.Add(CType(resources.GetObject("resource42"), System.Drawing.Image))
         Me.IList4.Images.Add(CType(resources.GetObject("resource43"), System.Drawing.Image))
         Me.IList4.ImageSize = New System.Drawing.Size(41, 20)
+        Me.ClientSize = New System.Drawing.Size(240, 270)
         Me.Controls.Add(Me.Panel4)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Panel2)

@@ -103,6 +103,7 @@ Partial Public Class frmMain
         Me.IList1.Images.Add(CType(resources.GetObject("resource"), System.Drawing.Image))
         Me.IList1.Images.Add(CType(resources.GetObject("resource1"), System.Drawing.Image))
         Me.IList1.ImageSize = New System.Drawing.Size(240, 24)
+        Me.ClientSize = New System.Drawing.Size(240, 270)
         Me.Controls.Add(Me.Panel5)
         Me.Controls.Add(Me.lstMain)
         Me.Controls.Add(Me.lblDisplay)
