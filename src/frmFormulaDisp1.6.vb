@@ -205,10 +205,11 @@ Partial Public Class frmFormulaDisp1
 
     ''' <summary>
     ''' On load only the tab control stays visible. The extra panel, the list box and the OK and
-    ''' cancel picture buttons are hidden.
+    ''' cancel picture buttons are hidden, and no conversion of an earlier calculator is kept.
     ''' </summary>
     Private Sub frmFormulaDisp1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         strformName = "b"
+        MenuItem3_Click(sender, e)
         Panel4.Visible = False
         lstbox.Visible = False
         butok.Visible = False
