@@ -1,15 +1,16 @@
 Public Class ButtonArray
     Inherits CollectionBase
     Private mSelectedIndex As String
-    Dim aButton As System.Windows.Forms.ComboBox = New ComboBox
+    Dim aButton As System.Windows.Forms.ComboBox
     Public ReadOnly HostForm As System.Windows.Forms.Form
 
 
     ''' <summary>
-    ''' Registers the list in List and on HostForm and places it 25 pixels per item, so the first
-    ''' call sets Top to 25 and Text to "Button 1".
+    ''' Makes a new list, registers it in List and on HostForm and places it 25 pixels per item, so
+    ''' the first call sets Top to 25 and Text to "Button 1".
     ''' </summary>
     Public Function AddNewButton() As System.Windows.Forms.ComboBox
+        aButton = New ComboBox
         List.Add(aButton)
         AddHandler aButton.SelectedIndexChanged, AddressOf ClickHandler
         HostForm.Controls.Add(aButton)

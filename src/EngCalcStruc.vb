@@ -555,8 +555,8 @@ Private Function CallBuiltinFunction _
 
 Dim fn As String
 
-' The L0 handler is empty, so any exception in a function returns 0. For example, FACT(1e20)
-' overflows CLng and gives 0.
+' Any exception in a function jumps to L0, which flags the error and returns 0. For example,
+' FACT(1e20) overflows CLng.
 On Error GoTo L0
 
 ' Flag an error if the function passed as parameter
@@ -611,8 +611,8 @@ Case "CUBE"
    CallBuiltinFunction = Math.Pow(Argument, 3)
 
 Case "CROOT"
-   ' Cube root
-   CallBuiltinFunction = Math.Pow(Argument, (1 / 3))
+   ' Cube root, taken of the magnitude and given the argument's sign, so CROOT(-8) is -2
+   CallBuiltinFunction = Math.Sign(Argument) * Math.Pow(Math.Abs(Argument), (1 / 3))
 
 Case "INVSQR"
    CallBuiltinFunction = 1 / Math.Pow(Argument, 2)
@@ -739,11 +739,11 @@ Case "ACOT"
 
    ' ARC cotangent
    If mode = 1 Then
-      CallBuiltinFunction = 1 / (Math.Atan(Argument) * (180 / Math.PI))
+      CallBuiltinFunction = Math.Atan(1 / Argument) * (180 / Math.PI)
    ElseIf mode = 2 Then
-      CallBuiltinFunction = 1 / Math.Atan(Argument)
+      CallBuiltinFunction = Math.Atan(1 / Argument)
    Else
-      CallBuiltinFunction = 1 / (Math.Atan(Argument) * (200 / Math.PI))
+      CallBuiltinFunction = Math.Atan(1 / Argument) * (200 / Math.PI)
    End If
 
 
@@ -751,11 +751,11 @@ Case "ASEC"
 
    ' ARC secant
    If mode = 1 Then
-      CallBuiltinFunction = 1 / (Math.Acos(Argument) * (180 / Math.PI))
+      CallBuiltinFunction = Math.Acos(1 / Argument) * (180 / Math.PI)
    ElseIf mode = 2 Then
-      CallBuiltinFunction = 1 / Math.Acos(Argument)
+      CallBuiltinFunction = Math.Acos(1 / Argument)
    Else
-      CallBuiltinFunction = 1 / (Math.Acos(Argument) * (200 / Math.PI))
+      CallBuiltinFunction = Math.Acos(1 / Argument) * (200 / Math.PI)
    End If
 
 
@@ -763,11 +763,11 @@ Case "ACSC"
 
    ' ARC cosecant
    If mode = 1 Then
-      CallBuiltinFunction = 1 / (Math.Asin(Argument) * (180 / Math.PI))
+      CallBuiltinFunction = Math.Asin(1 / Argument) * (180 / Math.PI)
    ElseIf mode = 2 Then
-      CallBuiltinFunction = 1 / Math.Asin(Argument)
+      CallBuiltinFunction = Math.Asin(1 / Argument)
    Else
-      CallBuiltinFunction = 1 / (Math.Asin(Argument) * (200 / Math.PI))
+      CallBuiltinFunction = Math.Asin(1 / Argument) * (200 / Math.PI)
    End If
 
 ' SINH(1) = (e - 1/e)/2, about 1.1752.
@@ -843,6 +843,7 @@ Case "SQRT"
 End Select
 Exit Function
 L0:
+errvalue = "0"
 End Function
 
 ' SkipSpaces()
@@ -966,10 +967,9 @@ Private Function ParseEXPO() As Double
          ' The right operand is the exponent
          lFactor = ParseValue()
 
-         ' Zero exponent check
+         ' A zero exponent gives 1
          If lFactor = 0 Then
-             errvalue = "0"
-             Exit Function
+             lRes = 1
 
          Else
 
@@ -1000,14 +1000,15 @@ Public Function fact(ByVal NUM As Long) As Double
 
 
  Dim j As Double
- If NUM >= 0 And NUM <> 0 Then
+ If NUM >= 0 Then
 
+     ' Above 25 is too large, as in the calculator's own factorial: flagged, giving 0.
      If NUM > 25 Then
-         fact = NUM
+         errvalue = "0"
          Exit Function
 
      End If
-     ' For 1 to 25 the product counts down, so 5 gives 5*4*3*2*1 = 120.
+     ' For 0 to 25 the product counts down, so 5 gives 5*4*3*2*1 = 120 and 0 gives 1.
      j = 1
      Do While (NUM > 0)
          j = j * NUM
@@ -1016,7 +1017,8 @@ Public Function fact(ByVal NUM As Long) As Double
      fact = j
      fact = fact
  Else
-     fact = NUM
+     ' A negative number has no factorial: flagged, giving 0.
+     errvalue = "0"
  End If
 
 End Function

@@ -11,6 +11,17 @@ Public Class PublicCallTests
         Assert.Equal(3.0, parser.ParseExpression("8-3-2", 1))
         Assert.Equal(4.0, parser.ParseExpression("SQRT(16)", 1))
         Assert.Equal(0.0015, parser.ParseExpression("1.5e-3", 1), 10)
+        Assert.Equal(1.0, parser.ParseExpression("5^0", 1))
+    End Sub
+
+    <Fact>
+    Public Sub ParserFunctionsGiveTheirValues()
+        Assert.Equal(45.0, parser.ParseExpression("ACOT(1)", 1), 10)
+        Assert.Equal(60.0, parser.ParseExpression("ASEC(2)", 1), 10)
+        Assert.Equal(30.0, parser.ParseExpression("ACSC(2)", 1), 10)
+        Assert.Equal(-2.0, parser.ParseExpression("CROOT(-8)", 1), 10)
+        Assert.Equal(1.0, parser.ParseExpression("FACT(0)", 1))
+        Assert.Equal(120.0, parser.ParseExpression("FACT(5)", 1))
     End Sub
 
     <Fact>
@@ -29,6 +40,11 @@ Public Class PublicCallTests
         Assert.Equal(0.0, parser.ParseExpression("4/0", 1))
         Assert.Equal(0.0, parser.ParseExpression("foo(2)", 1))
         Assert.Equal(0.0, parser.ParseExpression("(2+3", 1))
+        For Each outOfRange In New String() {"FACT(-3)", "FACT(26)"}
+            errvalue = Nothing
+            Assert.Equal(0.0, parser.ParseExpression(outOfRange, 1))
+            Assert.Equal("0", errvalue)
+        Next
     End Sub
 
     <Fact>
@@ -42,6 +58,10 @@ Public Class PublicCallTests
             Dim said = Answer(Sub() combo.SelectedIndex = 2)
             Assert.Equal(New String() {"you have clicked button "}, said.ToArray())
             Assert.Equal(2, combo.SelectedIndex)
+            Dim second = buttons.AddNewButton()
+            Assert.NotSame(combo, second)
+            Assert.Equal(New Control() {combo, second}, host.Controls.Cast(Of Control)().ToArray())
+            Assert.Equal(50, second.Top)
         End Using
     End Sub
 End Class
