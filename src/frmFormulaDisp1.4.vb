@@ -107,7 +107,7 @@ Partial Public Class frmFormulaDisp1
                             MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Rankine" Or strunit1txt = "ºR" Then
-                        If strunit2txt = "Rankine" Then
+                        If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v1 = Trim(strvaltext1)
                             MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
                         End If
@@ -206,7 +206,7 @@ Partial Public Class frmFormulaDisp1
                             MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Rankine" Or strunit1txt = "ºR" Then
-                        If strunit2txt = "Rankine" Then
+                        If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v2 = Trim(strvaltext2)
                             MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
                         End If
@@ -290,7 +290,7 @@ Partial Public Class frmFormulaDisp1
                             MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Rankine" Or strunit1txt = "ºR" Then
-                        If strunit2txt = "Rankine" Then
+                        If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v3 = Trim(strvaltext3)
                             MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
                         End If
@@ -373,7 +373,7 @@ Partial Public Class frmFormulaDisp1
                             MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Rankine" Or strunit1txt = "ºR" Then
-                        If strunit2txt = "Rankine" Then
+                        If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v4 = Trim(strvaltext4)
                             MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
                         End If
@@ -499,7 +499,7 @@ Partial Public Class frmFormulaDisp1
                             MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Rankine" Or strunit1txt = "ºR" Then
-                        If strunit2txt = "Rankine" Then
+                        If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v8 = Trim(strvaltext8)
                             MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
                         End If
@@ -592,6 +592,7 @@ Partial Public Class frmFormulaDisp1
             rec1.Close()
             rec2.Close()
             rec3.Close()
+            rec4.Close()
 
         Catch
         Finally

@@ -300,6 +300,7 @@ Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
                 If i = 5 Then txtValues6.Focus()
                 If i = 6 Then txtValues7.Focus()
                 If i = 7 Then txtValues8.Focus()
+                rec4.Close()
                 Exit Sub
             Else
 
@@ -314,7 +315,7 @@ Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
             End If
         Next i
 ' end of the validation'
-        ReDim result5(CInt(rec4.Fields(4).Value))
+        ReDim result5(CInt(rec4.Fields(4).Value) - 1)
 
         For Z = 0 To CInt(rec4.Fields(4).Value) - 1
             ' Formula text for output Z is read from field Z+38, and field 4 gives how many
@@ -386,7 +387,6 @@ Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
             MsgBox("To see the full value please tap on the Labels next to the Output Value with Colored Background", , "EngCalc- CYVELOR Tech")
         End If
         rec4.Close()
-        MsgBox("To see the full value please tap on the Labels next to the Output Value with Colored Background", , "EngCalc- CYVELOR Tech")
         ' Switches to the second tab so the results can be seen.
         TabControl1.SelectedIndex = 1
 End Sub

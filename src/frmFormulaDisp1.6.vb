@@ -14,6 +14,7 @@ Partial Public Class frmFormulaDisp1
         rec4.Open("select * from tbMain where ID =  '" & Replace(CStr(value), "'", "''") & "'", con)
         ' BOF right after opening means no row matched the ID, so nothing is built or saved.
         If rec4.BOF Then
+            rec4.Close()
             Exit Sub
         Else
             ' Field 3 holds the number of inputs, field 4 the number of outputs and field 2 the

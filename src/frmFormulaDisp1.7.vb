@@ -60,8 +60,9 @@ Partial Public Class frmFormulaDisp1
             Case "&"
               a &= b
               b = Token(expr, operation)
-            ' a holds finished terms and b the term being built, so * / \ ^ apply to b before it
-            ' is added: "2+3*4" gives b=3, then b=12, then a=2+12=14.
+            ' a holds finished terms and b the term being built, so * / \ apply to b before it
+            ' is added: "2+3*4" gives b=3, then b=12, then a=2+12=14. Token takes a power with
+            ' its operand.
             Case "+"
               a += b
               b = Token(expr, operation)

@@ -179,15 +179,23 @@ Partial Public Class frmFormulaDisp1
         Loop
         ' Every path ends here, so quoted text must still be numeric or CDbl throws.
         token = CDbl(token)
+        ' A power binds tighter than the operators around it, so it is taken here with its
+        ' operand: 2*3^2 is 2*9 and 2-3^2 is 2-9.
+        Dim rest As String = LTrim(Mid(expr, pos))
+        If Mid(rest, 1, 1) = "^" Then
+            pos = Len(expr) - Len(LTrim(Mid(rest, 2))) + 1
+            token = token ^ Token(expr, pos)
+        End If
     End Function
 
     ''' <summary>
     ''' The argument arrives as a Long, so a fractional result from Eval is converted on the way in.
-    ''' Zero, negatives and values above 25 show a message and return the input unchanged. Otherwise
-    ''' fact(4) = 4 * 3 * 2 * 1 = 24.
+    ''' Negatives and values above 25 show a message and return the input unchanged. Otherwise
+    ''' fact(4) = 4 * 3 * 2 * 1 = 24 and fact(0) = 1; the product is a Double, as 13! and above
+    ''' pass the Integer range.
     ''' </summary>
     Function fact(ByVal NUM As Long)
-        If NUM < 0 Or NUM = 0 Then
+        If NUM < 0 Then
             MsgBox("Illegal Negative Factorial", vbCritical, "EngCalc- Contoso Labs")
             Return NUM
         Else
@@ -195,7 +203,7 @@ Partial Public Class frmFormulaDisp1
                 MsgBox("value too large", vbCritical, "EngCalc- Contoso Labs")
                 Return NUM
             Else
-                Dim carryNum As Integer = 1
+                Dim carryNum As Double = 1
                 Do Until NUM <= 0
                     carryNum = carryNum * NUM
                     NUM = NUM - 1

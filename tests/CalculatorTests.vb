@@ -50,6 +50,7 @@ Public Class CalculatorTests
         RunCalc(calc)
         Assert.Equal("5000", calc.txtValOP1.Text)
         Assert.Equal(1041666.6667, CDbl(calc.txtValOP2.Text), 4)
+        Assert.Equal("", calc.txtValOP3.Text)
         Assert.Equal(1, calc.TabControl1.SelectedIndex)
     End Sub
 
@@ -163,6 +164,9 @@ Public Class CalculatorTests
             Assert.Equal(14.0, calc.Eval("2+3*4"))
             Assert.Equal(9.0, calc.Eval("(1+2)*3"))
             Assert.Equal(6.0, calc.Eval("10-sqr(16)"))
+            Assert.Equal(18.0, calc.Eval("2*3^2"))
+            Assert.Equal(6227020800.0, calc.Eval("fact(13)"))
+            Assert.Equal(1.0, calc.Eval("fact(0)"))
         End Using
     End Sub
 End Class
