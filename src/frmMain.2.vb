@@ -154,32 +154,32 @@ Partial Public Class frmMain
                                 frm2.lblval0.Visible = True
                                 frm2.cboval0.Visible = True
                                 rec5.MoveLast()
-                                frm2.lblval0.Text = rec5.Fields(2).Value
+                                frm2.lblval0.Text = rec5.Fields(1).Value
 
                                 rec5.MoveLast()
 
                                 rec5.MovePrevious()
 
 
-                                ' Column j of each data row goes into cboval j, for j from 0 to
-                                ' 13, while j is below the column count. Columns from 14 up never
-                                ' reach a list.
+                                ' Column j + 1 of each data row goes into cboval j, for j from 0
+                                ' to 13, while j + 1 is below the column count, as its heading
+                                ' does. Columns from 15 up never reach a list.
                                 While rec5.BOF <> True
 
-                                    frm2.cboval0.Items.Add(rec5.Fields(0).Value)
-                                    If CDbl(i2) >= 2 Then frm2.cboval1.Items.Add(rec5.Fields(1).Value)
-                                    If CDbl(i2) >= 3 Then frm2.cboval2.Items.Add(rec5.Fields(2).Value)
-                                    If CDbl(i2) >= 4 Then frm2.cboval3.Items.Add(rec5.Fields(3).Value)
-                                    If CDbl(i2) >= 5 Then frm2.cboval4.Items.Add(rec5.Fields(4).Value)
-                                    If CDbl(i2) >= 6 Then frm2.cboval5.Items.Add(rec5.Fields(5).Value)
-                                    If CDbl(i2) >= 7 Then frm2.cboval6.Items.Add(rec5.Fields(6).Value)
-                                    If CDbl(i2) >= 8 Then frm2.cboval7.Items.Add(rec5.Fields(7).Value)
-                                    If CDbl(i2) >= 9 Then frm2.cboval8.Items.Add(rec5.Fields(8).Value)
-                                    If CDbl(i2) >= 10 Then frm2.cboval9.Items.Add(rec5.Fields(9).Value)
-                                    If CDbl(i2) >= 11 Then frm2.cboval10.Items.Add(rec5.Fields(10).Value)
-                                    If CDbl(i2) >= 12 Then frm2.cboval11.Items.Add(rec5.Fields(11).Value)
-                                    If CDbl(i2) >= 13 Then frm2.cboval12.Items.Add(rec5.Fields(12).Value)
-                                    If CDbl(i2) >= 14 Then frm2.cboval13.Items.Add(rec5.Fields(13).Value)
+                                    frm2.cboval0.Items.Add(rec5.Fields(1).Value)
+                                    If CDbl(i2) >= 3 Then frm2.cboval1.Items.Add(rec5.Fields(2).Value)
+                                    If CDbl(i2) >= 4 Then frm2.cboval2.Items.Add(rec5.Fields(3).Value)
+                                    If CDbl(i2) >= 5 Then frm2.cboval3.Items.Add(rec5.Fields(4).Value)
+                                    If CDbl(i2) >= 6 Then frm2.cboval4.Items.Add(rec5.Fields(5).Value)
+                                    If CDbl(i2) >= 7 Then frm2.cboval5.Items.Add(rec5.Fields(6).Value)
+                                    If CDbl(i2) >= 8 Then frm2.cboval6.Items.Add(rec5.Fields(7).Value)
+                                    If CDbl(i2) >= 9 Then frm2.cboval7.Items.Add(rec5.Fields(8).Value)
+                                    If CDbl(i2) >= 10 Then frm2.cboval8.Items.Add(rec5.Fields(9).Value)
+                                    If CDbl(i2) >= 11 Then frm2.cboval9.Items.Add(rec5.Fields(10).Value)
+                                    If CDbl(i2) >= 12 Then frm2.cboval10.Items.Add(rec5.Fields(11).Value)
+                                    If CDbl(i2) >= 13 Then frm2.cboval11.Items.Add(rec5.Fields(12).Value)
+                                    If CDbl(i2) >= 14 Then frm2.cboval12.Items.Add(rec5.Fields(13).Value)
+                                    If CDbl(i2) >= 15 Then frm2.cboval13.Items.Add(rec5.Fields(14).Value)
 
                                     rec5.MovePrevious()
 
@@ -197,79 +197,79 @@ Partial Public Class frmMain
                                 rec6.MoveLast()
                                 frm2.lblval1.Visible = True
                                 frm2.cboval1.Visible = True
-                                frm2.lblval1.Text = rec6.Fields(3).Value
+                                frm2.lblval1.Text = rec6.Fields(2).Value
                             End If
                             If CDbl(i2) >= 4 Then
                                 rec6.MoveLast()
                                 frm2.lblval2.Visible = True
                                 frm2.cboval2.Visible = True
-                                frm2.lblval2.Text = rec6.Fields(4).Value
+                                frm2.lblval2.Text = rec6.Fields(3).Value
                             End If
                             If CDbl(i2) >= 5 Then
                                 rec6.MoveLast()
                                 frm2.lblval3.Visible = True
                                 frm2.cboval3.Visible = True
-                                frm2.lblval3.Text = rec6.Fields(5).Value
+                                frm2.lblval3.Text = rec6.Fields(4).Value
                             End If
                             If CDbl(i2) >= 6 Then
                                 rec6.MoveLast()
                                 frm2.lblval4.Visible = True
                                 frm2.cboval4.Visible = True
-                                frm2.lblval4.Text = rec6.Fields(6).Value
+                                frm2.lblval4.Text = rec6.Fields(5).Value
                             End If
                             If CDbl(i2) >= 7 Then
                                 rec6.MoveLast()
                                 frm2.lblval5.Visible = True
                                 frm2.cboval5.Visible = True
-                                frm2.lblval5.Text = rec6.Fields(7).Value
+                                frm2.lblval5.Text = rec6.Fields(6).Value
                             End If
                             If CDbl(i2) >= 8 Then
                                 rec6.MoveLast()
                                 frm2.lblval6.Visible = True
                                 frm2.cboval6.Visible = True
-                                frm2.lblval6.Text = rec6.Fields(8).Value
+                                frm2.lblval6.Text = rec6.Fields(7).Value
                             End If
                             If CDbl(i2) >= 9 Then
                                 rec6.MoveLast()
                                 frm2.lblval7.Visible = True
                                 frm2.cboval7.Visible = True
-                                frm2.lblval7.Text = rec6.Fields(9).Value
+                                frm2.lblval7.Text = rec6.Fields(8).Value
                             End If
                             If CDbl(i2) >= 10 Then
                                 rec6.MoveLast()
                                 frm2.lblval8.Visible = True
                                 frm2.cboval8.Visible = True
-                                frm2.lblval8.Text = rec6.Fields(10).Value
+                                frm2.lblval8.Text = rec6.Fields(9).Value
                             End If
                             If CDbl(i2) >= 11 Then
                                 rec6.MoveLast()
                                 frm2.lblval9.Visible = True
                                 frm2.cboval9.Visible = True
-                                frm2.lblval9.Text = rec6.Fields(11).Value
+                                frm2.lblval9.Text = rec6.Fields(10).Value
                             End If
                             If CDbl(i2) >= 12 Then
                                 rec6.MoveLast()
                                 frm2.lblval10.Visible = True
                                 frm2.cboval10.Visible = True
-                                frm2.lblval10.Text = rec6.Fields(12).Value
+                                frm2.lblval10.Text = rec6.Fields(11).Value
                             End If
                             If CDbl(i2) >= 13 Then
                                 rec6.MoveLast()
                                 frm2.lblval11.Visible = True
                                 frm2.cboval11.Visible = True
-                                frm2.lblval11.Text = rec6.Fields(13).Value
+                                frm2.lblval11.Text = rec6.Fields(12).Value
                             End If
                             If CDbl(i2) >= 14 Then
                                 rec6.MoveLast()
                                 frm2.lblval12.Visible = True
                                 frm2.cboval12.Visible = True
-                                frm2.lblval12.Text = rec6.Fields(14).Value
+                                frm2.lblval12.Text = rec6.Fields(13).Value
                             End If
                             If CDbl(i2) >= 15 Then
                                 rec6.MoveLast()
                                 frm2.lblval13.Visible = True
                                 frm2.cboval13.Visible = True
-                                frm2.lblval13.Text = rec6.Fields(15).Value
+                                frm2.lblval13.Text = rec6.Fields(14).Value
                             End If
 
                         Catch

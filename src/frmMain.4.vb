@@ -41,8 +41,7 @@ Partial Public Class frmMain
                 Exit Sub
             End If
             ' When flap = 5, a value shorter than 6 characters is looked up in tbConstMenu and a
-            ' longer one goes to formdisd2(). A value of exactly 6 characters matches neither
-            ' branch, and nothing opens.
+            ' longer one, 6 characters included, goes to formdisd2().
             If flap = 5 Then
                 If Len(value) < 6 Then
 
@@ -794,16 +793,16 @@ Partial Public Class frmMain
                         form2.Show()
                     End If
 
-                ElseIf Len(value) > 6 Then
-                    ' Values longer than 6 characters go to formdisd2() without the tbConstMenu
+                ElseIf Len(value) >= 6 Then
+                    ' Values of 6 characters or more go to formdisd2() without the tbConstMenu
                     ' lookup.
                     Call formdisd2()
                 End If
             Else
 
                 ' Here the length of the stored ID in field 0 of tbMain picks the screen, not the
-                ' length of value. An ID of exactly 6 characters goes to formdisd2(), unlike on
-                ' the flap = 5 path.
+                ' length of value. An ID of exactly 6 characters goes to formdisd2(), as on the
+                ' flap = 5 path.
                 rec1.Open("select * from tbMain where ID =  '" & Replace(value, "'", "''") & "'", con)
                 ' If no tbMain record matches, reading field 0 fails and the outer Catch ends the
                 ' click, so Close below is skipped.

@@ -5,7 +5,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Reads the selected formula's record and unit names, then opens frmFormulaDisp1 showing only
     ''' the input and output rows that the record fills in, each labelled with its unit. Any
-    ''' exception ends the routine with no message, leaving the form however far it got.
+    ''' exception ends the routine with its message, leaving the form however far it got.
     ''' </summary>
     Private Sub formdisd1()
         flap11 = 1
@@ -58,6 +58,7 @@ Partial Public Class frmMain
                             ' becomes the slot's label text.
                             rec2.Open("Select UID,UName from tbUnits where UID = '" & Replace(picup, "'", "''") & "' ", con)
                             arrUnitName(Z) = rec2.Fields(1).Value
+                            rec2.Close()
                             Z = Z + 1
                             strCount = strCount + 1
                             picup = ""
@@ -224,6 +225,9 @@ Partial Public Class frmMain
                 frmF.bunit5.Visible = True
             End If
             If rec3.Fields(10).Value.ToString <> vbNullString Then
+                If Len(Trim(rec3.Fields(10).Value)) > 25 And Len(Trim(rec3.Fields(10).Value)) < 50 Then
+                    frmF.lblValues6.Height = 28
+                End If
                 frmF.lblValues6.Text = rec3.Fields(10).Value & " (" & arrUnitName(5) & ")"
                 frmF.lblValues6.Visible = True
                 frmF.txtValues6.Visible = True
@@ -252,7 +256,7 @@ Partial Public Class frmMain
             If rec3.Fields(21).Value.ToString <> vbNullString Then
                 ' Output rows take consecutive slots starting at opUnit. With opUnit = 3, output 1
                 ' reads slot 3 and output 8 reads slot 10. If opUnit + 7 is past the end of the
-                ' array, the exception ends the routine through the Catch.
+                ' array, the exception ends the routine through the Catch, which shows it.
                 frmF.lblValO1.Text = rec3.Fields(21).Value & " (" & arrUnitName(opUnit) & ")"
                 frmF.lblValO1.Visible = True
                 frmF.txtValOP1.Visible = True
@@ -293,19 +297,21 @@ Partial Public Class frmMain
                 frmF.txtValOP8.Visible = True
             End If
 
-            ' Clears all 17 slots so the next formula starts empty. Otherwise a slot skipped by
-            ' 9999 would show a unit name left over from an earlier formula.
-            For Z = 0 To 16
-                arrUnitName(Z) = Nothing
-                arrUnitID(Z) = Nothing
-            Next
             rec1.Close()
             rec4.Close()
             rec2.Close()
             rec3.Close()
             rec5.Close()
             rec6.Close()
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "EngCalc - CYVELOR Tech")
+        Finally
+            ' Clears all 17 slots so the next formula starts empty, after a failure too. Otherwise
+            ' a slot skipped by 9999 would show a unit name left over from an earlier formula.
+            For Z = 0 To 16
+                arrUnitName(Z) = Nothing
+                arrUnitID(Z) = Nothing
+            Next
         End Try
 
     End Sub

@@ -10,9 +10,9 @@ Partial Public Class frmMain
         Dim lblid As String
         Dim g0 As String
         flap11 = 1
-        ' Any error lands in the empty Catch and is discarded. This includes a missing tbMain row
-        ' and CLng on a non-numeric token. The calculation form may already be showing with only
-        ' some fields filled.
+        ' Any error lands in the Catch, which shows its message. This includes a missing tbMain
+        ' row and CLng on a non-numeric token. The calculation form may already be showing with
+        ' only some fields filled.
         Try
             ' Both checks run before any database work, so nothing opens when no item or group is
             ' selected.
@@ -56,6 +56,7 @@ Partial Public Class frmMain
                             rec2 = New InTheHand.AdoceNet.Recordset
                             rec2.Open("Select UID,UName from tbUnits where UID = '" & lblid & "' ", con)
                             arrUnitName(Z) = rec2.Fields(1).Value
+                            rec2.Close()
                             Z = Z + 1
                             charPos = charPos + 1
                             lblid = ""
@@ -166,10 +167,10 @@ Partial Public Class frmMain
             xx.lblValues7.Text = ""
             xx.lblValues8.Text = ""
             I = 0
-            ' A name of "0" marks an unused input slot, which stays hidden. Input n is labelled
-            ' with the unit in arrUnitName(n - 1).
+            ' A name of "0", or an empty one, marks an unused slot, which stays hidden. Input n is
+            ' labelled with the unit in arrUnitName(n - 1).
             If rec3.Fields(5).Value.ToString <> "0" Then
-                If Not (rec3.Fields(5).Value.ToString = Nothing) Or Not (rec3.Fields(5).Value.ToString = "0") Then
+                If Not (rec3.Fields(5).Value.ToString = Nothing) And Not (rec3.Fields(5).Value.ToString = "0") Then
                     ' A trimmed name of 26 to 49 characters gets a 28-pixel label. Shorter and
                     ' longer names keep the designer height.
                     If Len(Trim(CStr(rec3.Fields(5).Value))) > 25 And Len(Trim(CStr(rec3.Fields(5).Value))) < 50 Then
@@ -182,7 +183,7 @@ Partial Public Class frmMain
                 End If
             End If
             If rec3.Fields(6).Value.ToString <> "0" Then
-                If Not (rec3.Fields(6).Value.ToString = Nothing) Or Not (rec3.Fields(6).Value.ToString = "0") Then
+                If Not (rec3.Fields(6).Value.ToString = Nothing) And Not (rec3.Fields(6).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(6).Value))) > 25 And Len(Trim(CStr(rec3.Fields(6).Value))) < 50 Then
                         xx.lblValues2.Height = 28
                     End If
@@ -193,7 +194,7 @@ Partial Public Class frmMain
                 End If
             End If
             If rec3.Fields(7).Value.ToString <> "0" Then
-                If Not (rec3.Fields(7).Value.ToString = Nothing) Or Not (rec3.Fields(7).Value.ToString = "0") Then
+                If Not (rec3.Fields(7).Value.ToString = Nothing) And Not (rec3.Fields(7).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(7).Value))) > 25 And Len(Trim(CStr(rec3.Fields(7).Value))) < 50 Then
                         xx.lblValues3.Height = 28
                     End If
@@ -204,7 +205,7 @@ Partial Public Class frmMain
                 End If
             End If
             If rec3.Fields(8).Value.ToString <> "0" Then
-                If Not (rec3.Fields(8).Value.ToString = Nothing) Or Not (rec3.Fields(8).Value.ToString = "0") Then
+                If Not (rec3.Fields(8).Value.ToString = Nothing) And Not (rec3.Fields(8).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(8).Value))) > 25 And Len(Trim(CStr(rec3.Fields(8).Value))) < 50 Then
                         xx.lblValues4.Height = 28
                     End If
@@ -215,7 +216,7 @@ Partial Public Class frmMain
                 End If
             End If
             If rec3.Fields(9).Value.ToString <> "0" Then
-                If Not (rec3.Fields(9).Value.ToString = Nothing) Or Not (rec3.Fields(9).Value.ToString = "0") Then
+                If Not (rec3.Fields(9).Value.ToString = Nothing) And Not (rec3.Fields(9).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(9).Value))) > 25 And Len(Trim(CStr(rec3.Fields(9).Value))) < 50 Then
                         xx.lblValues5.Height = 28
                     End If
@@ -226,7 +227,10 @@ Partial Public Class frmMain
                 End If
             End If
             If rec3.Fields(10).Value.ToString <> "0" Then
-                If Not (rec3.Fields(10).Value.ToString = Nothing) Or Not (rec3.Fields(10).Value.ToString = "0") Then
+                If Not (rec3.Fields(10).Value.ToString = Nothing) And Not (rec3.Fields(10).Value.ToString = "0") Then
+                    If Len(Trim(CStr(rec3.Fields(10).Value))) > 25 And Len(Trim(CStr(rec3.Fields(10).Value))) < 50 Then
+                        xx.lblValues6.Height = 28
+                    End If
                     xx.lblValues6.Text = rec3.Fields(10).Value & " (" & arrUnitName(5) & ")"
                     xx.lblValues6.Visible = True
                     xx.txtValues6.Visible = True
@@ -234,7 +238,7 @@ Partial Public Class frmMain
                 End If
             End If
             If rec3.Fields(11).Value.ToString <> "0" Then
-                If Not (rec3.Fields(11).Value.ToString = Nothing) Or Not (rec3.Fields(11).Value.ToString = "0") Then
+                If Not (rec3.Fields(11).Value.ToString = Nothing) And Not (rec3.Fields(11).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(11).Value))) > 25 And Len(Trim(CStr(rec3.Fields(11).Value))) < 50 Then
                         xx.lblValues7.Height = 28
                     End If
@@ -245,7 +249,7 @@ Partial Public Class frmMain
                 End If
             End If
             If rec3.Fields(12).Value.ToString <> "0" Then
-                If Not (rec3.Fields(12).Value.ToString = Nothing) Or Not (rec3.Fields(12).Value.ToString = "0") Then
+                If Not (rec3.Fields(12).Value.ToString = Nothing) And Not (rec3.Fields(12).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(12).Value))) > 25 And Len(Trim(CStr(rec3.Fields(12).Value))) < 50 Then
                         xx.lblValues8.Height = 28
                     End If
@@ -257,7 +261,7 @@ Partial Public Class frmMain
             End If
             '''''Result
             If rec3.Fields(21).Value.ToString <> "0" Then
-                If Not (rec3.Fields(21).Value.ToString = Nothing) Or Not (rec3.Fields(21).Value.ToString = "0") Then
+                If Not (rec3.Fields(21).Value.ToString = Nothing) And Not (rec3.Fields(21).Value.ToString = "0") Then
                     ' Result n takes arrUnitName(bunit + n - 1). Result rows show no bunit
                     ' control, unlike input rows.
                     xx.lblValO1.Text = rec3.Fields(21).Value & " (" & arrUnitName(bunit) & ")"
@@ -266,60 +270,54 @@ Partial Public Class frmMain
                 End If
             End If
             If rec3.Fields(22).Value.ToString <> "0" Then
-                If Not (rec3.Fields(22).Value.ToString = Nothing) Or Not (rec3.Fields(22).Value.ToString = "0") Then
+                If Not (rec3.Fields(22).Value.ToString = Nothing) And Not (rec3.Fields(22).Value.ToString = "0") Then
                     xx.lblValO2.Text = rec3.Fields(22).Value & " (" & arrUnitName(bunit + 1) & ")"
                     xx.lblValO2.Visible = True
                     xx.txtValOP2.Visible = True
                 End If
             End If
             If rec3.Fields(23).Value.ToString <> "0" Then
-                If Not (rec3.Fields(23).Value.ToString = Nothing) Or Not (rec3.Fields(23).Value.ToString = "0") Then
+                If Not (rec3.Fields(23).Value.ToString = Nothing) And Not (rec3.Fields(23).Value.ToString = "0") Then
                     xx.lblValO3.Text = rec3.Fields(23).Value & " (" & arrUnitName(bunit + 2) & ")"
                     xx.lblValO3.Visible = True
                     xx.txtValOP3.Visible = True
                 End If
             End If
             If rec3.Fields(24).Value.ToString <> "0" Then
-                If Not (rec3.Fields(24).Value.ToString = Nothing) Or Not (rec3.Fields(24).Value.ToString = "0") Then
+                If Not (rec3.Fields(24).Value.ToString = Nothing) And Not (rec3.Fields(24).Value.ToString = "0") Then
                     xx.lblValO4.Text = rec3.Fields(24).Value & " (" & arrUnitName(bunit + 3) & ")"
                     xx.lblValO4.Visible = True
                     xx.txtValOP4.Visible = True
                 End If
             End If
             If rec3.Fields(25).Value.ToString <> "0" Then
-                If Not (rec3.Fields(25).Value.ToString = Nothing) Or Not (rec3.Fields(25).Value.ToString = "0") Then
+                If Not (rec3.Fields(25).Value.ToString = Nothing) And Not (rec3.Fields(25).Value.ToString = "0") Then
                     xx.lblValO5.Text = rec3.Fields(25).Value & " (" & arrUnitName(bunit + 4) & ")"
                     xx.lblValO5.Visible = True
                     xx.txtValOP5.Visible = True
                 End If
             End If
             If rec3.Fields(26).Value.ToString <> "0" Then
-                If Not (rec3.Fields(26).Value.ToString = Nothing) Or Not (rec3.Fields(26).Value.ToString = "0") Then
+                If Not (rec3.Fields(26).Value.ToString = Nothing) And Not (rec3.Fields(26).Value.ToString = "0") Then
                     xx.lblValO6.Text = rec3.Fields(26).Value & " (" & arrUnitName(bunit + 5) & ")"
                     xx.lblValO6.Visible = True
                     xx.txtValOP6.Visible = True
                 End If
             End If
             If rec3.Fields(27).Value.ToString <> "0" Then
-                If Not (rec3.Fields(27).Value.ToString = Nothing) Or Not (rec3.Fields(27).Value.ToString = "0") Then
+                If Not (rec3.Fields(27).Value.ToString = Nothing) And Not (rec3.Fields(27).Value.ToString = "0") Then
                     xx.lblValO7.Text = rec3.Fields(27).Value & " (" & arrUnitName(bunit + 6) & ")"
                     xx.lblValO7.Visible = True
                     xx.txtValOP7.Visible = True
                 End If
             End If
             If rec3.Fields(28).Value.ToString <> "0" Then
-                If Not (rec3.Fields(28).Value.ToString = Nothing) Or Not (rec3.Fields(28).Value.ToString = "0") Then
+                If Not (rec3.Fields(28).Value.ToString = Nothing) And Not (rec3.Fields(28).Value.ToString = "0") Then
                     xx.lblValO8.Text = rec3.Fields(28).Value & " (" & arrUnitName(bunit + 7) & ")"
                     xx.lblValO8.Visible = True
                     xx.txtValOP8.Visible = True
                 End If
             End If
-            ' Slots 0 to 16 are reset, so the next formula starts without the unit names and IDs
-            ' parsed here. This runs only if nothing above threw.
-            For Z = 0 To 16
-                arrUnitName(Z) = Nothing
-                arrUnitID(Z) = 0
-            Next Z
             rec1.Close()
             rec4.Close()
             rec2.Close()
@@ -327,8 +325,15 @@ Partial Public Class frmMain
             rec5.Close()
             rec6.Close()
 
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "EngCalc - Northwind Labs")
+        Finally
+            ' Slots 0 to 16 are reset, so the next formula starts without the unit names and IDs
+            ' parsed here, after a failure too.
+            For Z = 0 To 16
+                arrUnitName(Z) = Nothing
+                arrUnitID(Z) = 0
+            Next Z
         End Try
 
     End Sub

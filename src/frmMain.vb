@@ -31,9 +31,11 @@ Partial Public Class frmMain
         Dim ds As DataSet
         ds = New DataSet("tbl_Category")
         da1.Fill(ds, "tbl_Category")
-        Me.cbGroup.DataSource = ds.Tables("tbl_Category")
+        ' The members are set before the data source, so the first group's selection already
+        ' reads its GID and lists its items.
         Me.cbGroup.DisplayMember = "GrpName"
         Me.cbGroup.ValueMember = "GID".ToString
+        Me.cbGroup.DataSource = ds.Tables("tbl_Category")
 
     End Sub
 

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports InTheHand.AdoceNet
 
 Public Class CalculatorTests
     Inherits ProgramTest
@@ -13,6 +14,23 @@ Public Class CalculatorTests
     Private Shared Function RunCalc(ByVal screen As frmFormulaDisp1) As List(Of String)
         Return Answer(Sub() screen.MenuItem1.PerformClick())
     End Function
+
+    ''' <summary>Adds a formula of one input and one output, in the units given, to the database.</summary>
+    Private Shared Sub AddFormula(ByVal id As String, ByVal group As String, ByVal title As String, ByVal units As String)
+        Dim formulas As New Recordset
+        formulas.Open("select * from tbMain", con)
+        formulas.AddNew()
+        formulas.Fields(0).Value = id
+        formulas.Fields(1).Value = group
+        formulas.Fields(2).Value = title
+        formulas.Fields(3).Value = "1"
+        formulas.Fields(4).Value = "1"
+        formulas.Fields(5).Value = "Mass"
+        formulas.Fields(21).Value = "Weight"
+        formulas.Fields(37).Value = units
+        formulas.Fields(38).Value = "Iput1*9.81"
+        formulas.Update()
+    End Sub
 
     <Fact>
     Public Sub ShortIdFormulaShowsItsInputsAndOutputsWithUnits()
@@ -39,6 +57,24 @@ Public Class CalculatorTests
         Assert.False(calc.txtValues3.Visible)
         Assert.Equal("Normal Force (N)", calc.lblValO2.Text)
         Assert.Equal("", calc.lblValO3.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SixCharacterIdInAConstantsGroupOpensTheCalculator()
+        AddFormula("CN0002", "21", "Weight from Mass", "2071,2011,")
+        Dim calc = Calculator("Material Constants", "Weight from Mass")
+        Assert.Equal("Mass (kg)", calc.lblValues1.Text)
+        Assert.Equal("Weight (N)", calc.lblValO1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedLaunchSaysWhyAndKeepsNoUnitOfIt()
+        AddFormula("BX1", "1", "Broken Short", "2002,x")
+        AddFormula("BX00001", "1", "Broken Long", "2002,x,")
+        For Each title In New String() {"Broken Short", "Broken Long"}
+            Assert.Contains("""x""", Launch(ShowMain("Mechanics", title)).Single())
+            Assert.Null(arrUnitName(0))
+        Next
     End Sub
 
     <Fact>
