@@ -186,9 +186,11 @@ Public Class frmNew
         ' recordsets.
         Dim CategoryDataSet As New DataSet("tbl_Category")
         oComm18.Fill(CategoryDataSet, "tbl_Category")
-        cbProperty.DataSource = CategoryDataSet.Tables("tbl_Category")
+        ' The members are set before the data source, so the first property's selection already
+        ' reads its PropId and lists its base units.
         cbProperty.DisplayMember = "TypeName"
         cbProperty.ValueMember = "PropId".ToString()
+        cbProperty.DataSource = CategoryDataSet.Tables("tbl_Category")
 
         ibut0.Visible = True
         ibut1.Visible = True
@@ -335,6 +337,7 @@ Public Class frmNew
                 If rec3.Fields(1).Value = (Trim(txtValue.Text)) Then
                     MsgBox("Property already exsists", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "EngCalc- Sample Works")
                     txtValue.Focus()
+                    rec3.Close()
                     Exit Sub
                 End If
             Catch
@@ -408,9 +411,9 @@ Public Class frmNew
 
         If rbutUnit.Checked = True Then
 
-            ' In Unit mode txtUnitValue holds the factor and must be numeric, since the base
-            ' factor is divided by it further down.
-            If Len(Trim(txtUnitValue.Text)) = 0 Or Not (IsNumeric(txtUnitValue.Text)) Then
+            ' In Unit mode txtUnitValue holds the factor and must be a number other than 0, since
+            ' the base factor is divided by it further down.
+            If Len(Trim(txtUnitValue.Text)) = 0 Or Not (IsNumeric(txtUnitValue.Text)) OrElse CDbl(txtUnitValue.Text) = 0 Then
                 MsgBox("Invalid Base Unit", MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "EngCalc- Sample Works")
                 txtUnitValue.Focus()
                 Exit Sub
@@ -428,11 +431,12 @@ Public Class frmNew
 
 
                 rec3 = New InTheHand.AdoceNet.Recordset()
-                rec3.Open("select * from tbGroup where GrpName='" & Replace(strVal, "'", "''") & "'", con)
+                rec3.Open("select * from tbUnits where UName='" & Replace(strVal, "'", "''") & "'", con)
 
                 If rec3.Fields(1).Value = (Trim(txtValue.Text)) Then
                     MsgBox("Property already exsists", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "EngCalc- Sample Works")
                     txtValue.Focus()
+                    rec3.Close()
                     Exit Sub
                 End If
             Catch
@@ -456,6 +460,8 @@ Public Class frmNew
             If Len(Trim(cbUnit.Text)) = 0 Or IsNumeric(cbUnit.Text) = True Then
                 MsgBox("Select a Property from the list Below", MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "EngCalc- Sample Works")
                 txtUnitValue.Focus()
+                rec1.Close()
+                rec3.Close()
                 Exit Sub
             End If
             Dim RcstrBaseVal As String
@@ -471,8 +477,7 @@ Public Class frmNew
             RcstrBaseVal = CStr(rec2.Fields(2).Value)
             ' The new unit's factor is the base unit's stored factor divided by the entered
             ' factor. With a base factor of 1 and an entered 1000, the stored value is 0.001. With
-            ' a base factor of 0.001 and an entered 10, it is 0.0001. An entered 0 passes
-            ' IsNumeric above and gives an infinite Double here, not an exception.
+            ' a base factor of 0.001 and an entered 10, it is 0.0001.
             dblUnitVal = CDbl(RcstrBaseVal) / CDbl(txtUnitValue.Text)
 
             rec1.Fields(2).Value = (CStr(dblUnitVal))

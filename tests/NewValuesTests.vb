@@ -26,6 +26,7 @@ Public Class NewValuesTests
         Assert.Empty(Add(screen))
         Assert.Equal("1", Factor("tbUnits", "Pa"))
         Assert.Equal(New String() {"Select a Property from the list Below"}, Answer(Sub() screen.rbutUnit.PerformClick()).ToArray())
+        Assert.Equal("m", screen.cbUnit.Text)
         screen.cbProperty.SelectedIndex = screen.cbProperty.FindStringExact("Pressure")
         Assert.Equal("Pa", screen.cbUnit.Text)
         screen.txtValue.Text = "kPa"
