@@ -291,7 +291,7 @@ Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 ' validation for null variable to input values.'
         For i = 0 To CInt(rec4.Fields(3).Value) - 1
             If Len(Trim(val(i))) = 0 Or IsNumeric(Trim(val(i))) = False Then
-                MsgBox("Invalid Input", 48, ERLabel)
+                MsgBox("Invalid Input", MsgBoxStyle.Exclamation, ERLabel)
                 If i = 0 Then txtValues1.Focus()
                 If i = 1 Then txtValues2.Focus()
                 If i = 2 Then txtValues3.Focus()

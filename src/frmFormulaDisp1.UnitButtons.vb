@@ -6,9 +6,9 @@ Partial Public Class frmFormulaDisp1
         ' Len counts an empty box and a Nothing string both as 0, so the unit list opens only when
         ' the box holds at least one character. A box of spaces still passes.
         If Len(txtValues1.Text) = 0 Then
-            ' Style 16 is the critical icon with an OK button only; nothing else in this handler
+            ' The critical icon with an OK button only; nothing else in this handler
             ' runs, so the tab view stays as it is.
-            MsgBox("Please enter a value first", 16, "EngCalc- Sample Software")
+            MsgBox("Please enter a value first", MsgBoxStyle.Critical, "EngCalc- Sample Software")
         Else
             ' strnum and the value passed to formdi count from 0, one below num: the first box
             ' gives 0 here and 1 for num.
@@ -33,7 +33,7 @@ Partial Public Class frmFormulaDisp1
     ''' </summary>
     Private Sub bunit2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bunit2.Click
         If Len(txtValues2.Text) = 0 Then
-            MsgBox("Please enter a value first", 16, "EngCalc- Sample Software")
+            MsgBox("Please enter a value first", MsgBoxStyle.Critical, "EngCalc- Sample Software")
         Else
             formdi(1)
             num = 2
@@ -49,7 +49,7 @@ Partial Public Class frmFormulaDisp1
 
     Private Sub bunit3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bunit3.Click
         If Len(txtValues3.Text) = 0 Then
-            MsgBox("Please enter a value first", 16, "EngCalc- Sample Software")
+            MsgBox("Please enter a value first", MsgBoxStyle.Critical, "EngCalc- Sample Software")
         Else
             formdi(2)
             num = 3
@@ -65,7 +65,7 @@ Partial Public Class frmFormulaDisp1
 
     Private Sub bunit4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bunit4.Click
         If Len(txtValues4.Text) = 0 Then
-            MsgBox("Please enter a value first", 16, "EngCalc- Sample Software")
+            MsgBox("Please enter a value first", MsgBoxStyle.Critical, "EngCalc- Sample Software")
         Else
             formdi(3)
             num = 4
@@ -81,7 +81,7 @@ Partial Public Class frmFormulaDisp1
 
     Private Sub bunit5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bunit5.Click
         If Len(txtValues5.Text) = 0 Then
-            MsgBox("Please enter a value first", 16, "EngCalc- Sample Software")
+            MsgBox("Please enter a value first", MsgBoxStyle.Critical, "EngCalc- Sample Software")
         Else
             formdi(4)
             num = 5
@@ -97,7 +97,7 @@ Partial Public Class frmFormulaDisp1
 
     Private Sub bunit6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bunit6.Click
         If Len(txtValues6.Text) = 0 Then
-            MsgBox("Please enter a value first", 16, "EngCalc- Sample Software")
+            MsgBox("Please enter a value first", MsgBoxStyle.Critical, "EngCalc- Sample Software")
         Else
             formdi(5)
             num = 6
@@ -113,7 +113,7 @@ Partial Public Class frmFormulaDisp1
 
     Private Sub bunit7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bunit7.Click
         If Len(txtValues7.Text) = 0 Then
-            MsgBox("Please enter a value first", 16, "EngCalc- Sample Software")
+            MsgBox("Please enter a value first", MsgBoxStyle.Critical, "EngCalc- Sample Software")
         Else
             formdi(6)
             num = 7
@@ -129,7 +129,7 @@ Partial Public Class frmFormulaDisp1
 
     Private Sub bunit8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bunit8.Click
         If Len(txtValues8.Text) = 0 Then
-            MsgBox("Please enter a value first", 16, "EngCalc- Sample Software")
+            MsgBox("Please enter a value first", MsgBoxStyle.Critical, "EngCalc- Sample Software")
         Else
             formdi(7)
             num = 8

@@ -62,7 +62,7 @@ Partial Public Class frmFormulaDisp1
                             ' Same unit on both sides, so the entered text is taken over as is,
                             ' without Trim or parsing.
                             v1 = strvaltext1
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             ' Each target check is its own If rather than ElseIf. Since the names
@@ -71,84 +71,84 @@ Partial Public Class frmFormulaDisp1
                             ' non-numeric text throws. Example: 212 ºF gives (212 - 32) / 1.8 =
                             ' 100 ºC.
                             v1 = (Trim(strvaltext1) - 32) / 1.8
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             ' Because one operand is a number, + adds here instead of
                             ' concatenating. Example: 32 ºF + 459.67 = 491.67 ºR.
                             v1 = Trim(strvaltext1) + 459.67
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             ' This goes through Rankine first. Example: 32 ºF gives (32 + 459.67)
                             ' / 1.8 = 273.15 K.
                             v1 = (Trim(strvaltext1) + 459.67) / 1.8
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Celsius" Or strunit1txt = "ºC" Then
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v1 = strvaltext1
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             ' Example: 100 ºC * 1.8 + 32 = 212 ºF.
                             v1 = ((CDbl(Trim(strvaltext1)) * 1.8 + 32))
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             ' 491.67 equals 459.67 + 32, so this is the Fahrenheit result plus
                             ' 459.67. Example: 100 ºC gives 180 + 491.67 = 671.67 ºR.
                             v1 = Trim(strvaltext1) * 1.8 + 491.67
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             ' Example: 25 ºC + 273.15 = 298.15 K.
                             v1 = Trim(strvaltext1) + 273.15
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Rankine" Or strunit1txt = "ºR" Then
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v1 = Trim(strvaltext1)
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             ' Example: 491.67 ºR - 459.67 = 32 ºF.
                             v1 = Trim(strvaltext1) - 459.67
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             ' Example: 671.67 ºR gives (671.67 - 491.67) / 1.8 = 100 ºC.
                             v1 = (Trim(strvaltext1) - 491.67) / 1.8
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             ' Rankine and Kelvin both start at absolute zero, so only the scale
                             ' factor applies. Example: 491.67 / 1.8 = 273.15 K.
                             v1 = Trim(strvaltext1) / 1.8
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
 
                     ElseIf strunit1txt = "Kelvin" Or strunit1txt = "ºK" Then
 
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v1 = Trim(strvaltext1)
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             ' Example: 273.15 K * 1.8 = 491.67, and 491.67 - 459.67 = 32 ºF.
                             v1 = Trim(strvaltext1) * 1.8 - 459.67
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             ' Example: 300 K - 273.15 = 26.85 ºC.
                             v1 = Trim(strvaltext1) - 273.15
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             ' No offset is needed, since both scales start at zero. Example:
                             ' 273.15 K * 1.8 = 491.67 ºR.
                             v1 = Trim(strvaltext1) * 1.8
-                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     End If
                 Else
@@ -158,7 +158,7 @@ Partial Public Class frmFormulaDisp1
                     v1 = DoConvert(CSng(strvaltext1), strunit1txt, strunit2txt, strunit2ID)
                     ' Style 64 shows the information icon. The message appears only when a
                     ' conversion ran.
-                    MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext1 & " " & strunit1txt & "=" & v1 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 End If
 
                 strvaltext1 = Nothing
@@ -174,77 +174,77 @@ Partial Public Class frmFormulaDisp1
                     If strunit1txt = "Fahrenheit" Or strunit1txt = "ºF" Then
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v2 = strvaltext2
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v2 = (Trim(strvaltext2) - 32) / 1.8
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v2 = Trim(strvaltext2) + 459.67
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v2 = (Trim(strvaltext2) + 459.67) / 1.8
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Celsius" Or strunit1txt = "ºC" Then
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v2 = strvaltext2
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v2 = ((CDbl(Trim(strvaltext2)) * 1.8 + 32))
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v2 = Trim(strvaltext2) * 1.8 + 491.67
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v2 = Trim(strvaltext2) + 273.15
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Rankine" Or strunit1txt = "ºR" Then
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v2 = Trim(strvaltext2)
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v2 = Trim(strvaltext2) - 459.67
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v2 = (Trim(strvaltext2) - 491.67) / 1.8
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v2 = Trim(strvaltext2) / 1.8
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
 
                     ElseIf strunit1txt = "Kelvin" Or strunit1txt = "ºK" Then
 
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v2 = Trim(strvaltext2)
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v2 = Trim(strvaltext2) * 1.8 - 459.67
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v2 = Trim(strvaltext2) - 273.15
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v2 = Trim(strvaltext2) * 1.8
-                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     End If
                 Else
                     v2 = DoConvert(CSng(strvaltext2), strunit1txt, strunit2txt, strunit2ID)
-                    MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext2 & " " & strunit1txt & "=" & v2 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 End If
                 strvaltext2 = Nothing
             End If
@@ -258,77 +258,77 @@ Partial Public Class frmFormulaDisp1
                     If strunit1txt = "Fahrenheit" Or strunit1txt = "ºF" Then
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v3 = strvaltext3
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v3 = (Trim(strvaltext3) - 32) / 1.8
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v3 = Trim(strvaltext3) + 459.67
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v3 = (Trim(strvaltext3) + 459.67) / 1.8
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Celsius" Or strunit1txt = "ºC" Then
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v3 = strvaltext3
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v3 = ((CDbl(Trim(strvaltext3)) * 1.8 + 32))
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v3 = Trim(strvaltext3) * 1.8 + 491.67
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v3 = Trim(strvaltext3) + 273.15
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Rankine" Or strunit1txt = "ºR" Then
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v3 = Trim(strvaltext3)
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v3 = Trim(strvaltext3) - 459.67
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v3 = (Trim(strvaltext3) - 491.67) / 1.8
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v3 = Trim(strvaltext3) / 1.8
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
 
                     ElseIf strunit1txt = "Kelvin" Or strunit1txt = "ºK" Then
 
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v3 = Trim(strvaltext3)
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v3 = Trim(strvaltext3) * 1.8 - 459.67
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v3 = Trim(strvaltext3) - 273.15
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v3 = Trim(strvaltext3) * 1.8
-                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     End If
                 Else
                     v3 = DoConvert(CSng(strvaltext3), strunit1txt, strunit2txt, strunit2ID)
-                    MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext3 & " " & strunit1txt & "=" & v3 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 End If
                 strvaltext3 = Nothing
             End If
@@ -341,77 +341,77 @@ Partial Public Class frmFormulaDisp1
                     If strunit1txt = "Fahrenheit" Or strunit1txt = "ºF" Then
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v4 = strvaltext4
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v4 = (Trim(strvaltext4) - 32) / 1.8
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v4 = Trim(strvaltext4) + 459.67
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v4 = (Trim(strvaltext4) + 459.67) / 1.8
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Celsius" Or strunit1txt = "ºC" Then
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v4 = strvaltext4
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v4 = ((CDbl(Trim(strvaltext4)) * 1.8 + 32))
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v4 = Trim(strvaltext4) * 1.8 + 491.67
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v4 = Trim(strvaltext4) + 273.15
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Rankine" Or strunit1txt = "ºR" Then
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v4 = Trim(strvaltext4)
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v4 = Trim(strvaltext4) - 459.67
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v4 = (Trim(strvaltext4) - 491.67) / 1.8
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v4 = Trim(strvaltext4) / 1.8
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
 
                     ElseIf strunit1txt = "Kelvin" Or strunit1txt = "ºK" Then
 
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v4 = Trim(strvaltext4)
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v4 = Trim(strvaltext4) * 1.8 - 459.67
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v4 = Trim(strvaltext4) - 273.15
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v4 = Trim(strvaltext4) * 1.8
-                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     End If
                 Else
                     v4 = DoConvert(CSng(strvaltext4), strunit1txt, strunit2txt, strunit2ID)
-                    MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext4 & " " & strunit1txt & "=" & v4 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 End If
                 strvaltext4 = Nothing
             End If
@@ -422,10 +422,10 @@ Partial Public Class frmFormulaDisp1
                 ' and the message shows the same number under both unit names.
                 If strunitid = "1021" Or strunitid = "1015" Or strunitid = "1017" Or strunitid = "1020" Then
                     v5 = strvaltext5
-                    MsgBox(strvaltext5 & " " & strunit1txt & "=" & v5 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext5 & " " & strunit1txt & "=" & v5 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 Else
                     v5 = DoConvert(CSng(strvaltext5), strunit1txt, strunit2txt, strunit2ID)
-                    MsgBox(strvaltext5 & " " & strunit1txt & "=" & v5 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext5 & " " & strunit1txt & "=" & v5 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 End If
                 strvaltext5 = Nothing
             End If
@@ -437,10 +437,10 @@ Partial Public Class frmFormulaDisp1
                 ' As with the fifth input, these IDs pass the text through unchanged.
                 If strunitid = "1021" Or strunitid = "1015" Or strunitid = "1017" Or strunitid = "1020" Then
                     v6 = strvaltext6
-                    MsgBox(strvaltext6 & " " & strunit1txt & "=" & v6 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext6 & " " & strunit1txt & "=" & v6 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 Else
                     v6 = DoConvert(CSng(strvaltext6), strunit1txt, strunit2txt, strunit2ID)
-                    MsgBox(strvaltext6 & " " & strunit1txt & "=" & v6 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext6 & " " & strunit1txt & "=" & v6 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 End If
                 strvaltext6 = Nothing
             End If
@@ -451,10 +451,10 @@ Partial Public Class frmFormulaDisp1
                 ' As with the fifth input, these IDs pass the text through unchanged.
                 If strunitid = "1021" Or strunitid = "1015" Or strunitid = "1017" Or strunitid = "1020" Then
                     v7 = strvaltext7
-                    MsgBox(strvaltext7 & " " & strunit1txt & "=" & v7 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext7 & " " & strunit1txt & "=" & v7 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 Else
                     v7 = DoConvert(CSng(strvaltext7), strunit1txt, strunit2txt, strunit2ID)
-                    MsgBox(strvaltext7 & " " & strunit1txt & "=" & v7 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext7 & " " & strunit1txt & "=" & v7 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 End If
                 strvaltext7 = Nothing
             End If
@@ -467,78 +467,78 @@ Partial Public Class frmFormulaDisp1
                     If strunit1txt = "Fahrenheit" Or strunit1txt = "ºF" Then
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v8 = strvaltext8
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v8 = (Trim(strvaltext8) - 32) / 1.8
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v8 = Trim(strvaltext8) + 459.67
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v8 = (Trim(strvaltext8) + 459.67) / 1.8
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Celsius" Or strunit1txt = "ºC" Then
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v8 = strvaltext8
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v8 = ((CDbl(Trim(strvaltext8)) * 1.8 + 32))
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v8 = Trim(strvaltext8) * 1.8 + 491.67
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v8 = Trim(strvaltext8) + 273.15
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     ElseIf strunit1txt = "Rankine" Or strunit1txt = "ºR" Then
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v8 = Trim(strvaltext8)
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v8 = Trim(strvaltext8) - 459.67
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v8 = (Trim(strvaltext8) - 491.67) / 1.8
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v8 = Trim(strvaltext8) / 1.8
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
 
                     ElseIf strunit1txt = "Kelvin" Or strunit1txt = "ºK" Then
 
                         If strunit2txt = "Kelvin" Or strunit2txt = "ºK" Then
                             v8 = Trim(strvaltext8)
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Fahrenheit" Or strunit2txt = "ºF" Then
                             v8 = Trim(strvaltext8) * 1.8 - 459.67
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Celsius" Or strunit2txt = "ºC" Then
                             v8 = Trim(strvaltext8) - 273.15
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                         If strunit2txt = "Rankine" Or strunit2txt = "ºR" Then
                             v8 = Trim(strvaltext8) * 1.8
-                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                            MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                         End If
                     End If
 
                 Else
                     v8 = DoConvert(CSng(strvaltext8), strunit1txt, strunit2txt, strunit2ID)
-                    MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, 64, "EngCalc- CYVELOR Tech")
+                    MsgBox(strvaltext8 & " " & strunit1txt & "=" & v8 & " " & strunit2txt, MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")
                 End If
                 strvaltext8 = Nothing
             End If

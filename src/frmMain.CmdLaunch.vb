@@ -21,7 +21,7 @@ Partial Public Class frmMain
             ' lblDisplay text is copied into the title labels of the lookup screen, so an empty
             ' one is turned away here.
             If Len(lblDisplay.Text) = 0 Then
-                MsgBox("No Items Selected", 0, "EngCalc - CYVELOR Tech")
+                MsgBox("No Items Selected", MsgBoxStyle.OkOnly, "EngCalc - CYVELOR Tech")
                 Exit Sub
             End If
             ' lstMain must have a selection. With none, SelectedValue is Nothing, ToString throws,
@@ -30,7 +30,7 @@ Partial Public Class frmMain
 
             If Len(Trim(cbGroup.Text)) = 0 Then
                 ' The result of this MsgBox is not read, so OK and Cancel both end the click.
-                MsgBox("Group is not Selected", 1, "EngCalc - CYVELOR Tech")
+                MsgBox("Group is not Selected", MsgBoxStyle.OkCancel, "EngCalc - CYVELOR Tech")
                 Exit Sub
             End If
             ' Nothing is looked up unless flap is 5. Otherwise the click only sets flap11.

@@ -17,11 +17,11 @@ Partial Public Class frmMain
             ' Both checks run before any database work, so nothing opens when no item or group is
             ' selected.
             If Len(lblDisplay.Text) = 0 Then
-                MsgBox("No Items Selected", 0, "EngCalc - Northwind Labs")
+                MsgBox("No Items Selected", MsgBoxStyle.OkOnly, "EngCalc - Northwind Labs")
                 Exit Sub
             End If
             If (Len(Trim(cbGroup.Text)) = 0) Then
-                MsgBox("Group is not Selected", 1, "EngCalc - Northwind Labs")
+                MsgBox("Group is not Selected", MsgBoxStyle.OkCancel, "EngCalc - Northwind Labs")
                 Exit Sub
             End If
             strUnitsCSV = ""
