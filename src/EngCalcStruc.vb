@@ -1015,7 +1015,6 @@ Public Function fact(ByVal NUM As Long) As Double
          NUM = NUM - 1
      Loop
      fact = j
-     fact = fact
  Else
      ' A negative number has no factorial: flagged, giving 0.
      errvalue = "0"

@@ -287,7 +287,7 @@ Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         rec4 = New Recordset
         ' Single quotes in the ID are doubled so that the value stays inside the SQL string
         ' literal.
-        rec4.Open("select * from tbMain where ID ='" & Replace(CStr(value), "'", "''") & "'", con)
+        rec4.Open("select * from tbMain where ID ='" & Replace(value, "'", "''") & "'", con)
 ' validation for null variable to input values.'
         For i = 0 To CInt(rec4.Fields(3).Value) - 1
             If Len(Trim(val(i))) = 0 Or IsNumeric(Trim(val(i))) = False Then

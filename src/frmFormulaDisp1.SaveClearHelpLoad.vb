@@ -11,7 +11,7 @@ Partial Public Class frmFormulaDisp1
         Dim nVals As Integer
         Dim str() As String
         ' Single quotes in the ID are doubled so the value stays one SQL string literal.
-        rec4.Open("select * from tbMain where ID =  '" & Replace(CStr(value), "'", "''") & "'", con)
+        rec4.Open("select * from tbMain where ID =  '" & Replace(value, "'", "''") & "'", con)
         ' BOF right after opening means no row matched the ID, so nothing is built or saved.
         If rec4.BOF Then
             rec4.Close()

@@ -261,8 +261,6 @@ Partial Public Class frmFormulaDisp1
             ' comma to be picked up. Values of six or more characters use the list as stored.
             If Len(value) < 6 Then
                 strUnitsCSV = strUnitsCSV & ","
-            Else
-                strUnitsCSV = strUnitsCSV
             End If
             Do Until i > Len(Trim(strUnitsCSV))
                 Dim Y As String

@@ -30,11 +30,10 @@ Partial Public Class frmMain
             rec1 = New InTheHand.AdoceNet.Recordset
             ' Doubling single quotes stops an apostrophe in value from ending the SQL string
             ' literal.
-            rec1.Open("select * from tbMain where ID =  '" & Replace(CStr(value), "'", "''") & "'", con)
+            rec1.Open("select * from tbMain where ID =  '" & Replace(value, "'", "''") & "'", con)
             strUnitsCSV = rec1.Fields(37).Value
             charPos = 1
             Z = 0
-            strUnitsCSV = strUnitsCSV
             ' Each token ends at a comma and fills the next slot Z in order. For example,
             ' "3,9999,5," puts unit 3's name in slot 0, leaves slot 1 as it is, puts unit 5's name
             ' in slot 2, and ends with Z = 3. Text after the last comma is never stored, so the
@@ -71,7 +70,7 @@ Partial Public Class frmMain
             Dim xx As New frmFormulaDisp1
             xx.Show()
             rec3 = New InTheHand.AdoceNet.Recordset
-            rec3.Open("Select * from tbMain where ID = '" & Replace(CStr(value), "'", "''") & "'", con)
+            rec3.Open("Select * from tbMain where ID = '" & Replace(value, "'", "''") & "'", con)
             Dim bunit As Integer
             ' Field 3 is the slot in arrUnitName where the result units begin. Inputs use slots 0
             ' to 7 by position, so with bunit = 4, result 1 takes the unit in slot 4 and result 2

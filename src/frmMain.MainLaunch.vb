@@ -4,7 +4,7 @@ Imports InTheHand.AdoceNet
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
+#Region " Launch "
 
     ''' <summary>
     ''' Opens the screen for the selected menu entry: a table window, a help page, a multi-value
