@@ -5,7 +5,7 @@ Imports InTheHand.Data.Adoce
 ''' The start of the program, its database connections, and the recordsets and values that the
 ''' screens hand to each other.
 ''' </summary>
-Module Module2
+Module Program
     Public con As New Connection
     Public con1 As AdoceConnection
     Public rec1 As New Recordset
