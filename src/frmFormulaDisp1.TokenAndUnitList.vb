@@ -291,9 +291,9 @@ Partial Public Class frmFormulaDisp1
             rec2.Open("select * from tbUnits where UID='" & strval2 & "'", con)
             ' Field 3 of the unit row is its PropID. Every unit sharing that PropID is listed as a
             ' conversion target.
-            cv1 = rec2.Fields(3).Value
+            strPropID = rec2.Fields(3).Value
             rec3 = New Recordset
-            rec3.Open("select * from tbUnits  where PropID='" & Replace(cv1, "'", "''") & "'", con)
+            rec3.Open("select * from tbUnits  where PropID='" & Replace(strPropID, "'", "''") & "'", con)
             Do While rec3.EOF <> True
                 lstbox.Items.Add(rec3.Fields(1).Value)
                 rec3.MoveNext()

@@ -21,10 +21,10 @@ Partial Public Class frmFormulaDisp1
             strBtnText = lstbox.SelectedItem.ToString
 
             rec4 = New Recordset
-            ' Single quotes in the selected name and in cv1 are doubled so they stay inside the
+            ' Single quotes in the selected name and in strPropID are doubled so they stay inside the
             ' SQL string literals, and every query below does the same. A row must match both the
-            ' name and cv1.
-            rec4.Open("select * from tbUnits where UName = '" & Replace(strBtnText, "'", "''") & "' and  PropID ='" & Replace(cv1, "'", "''") & "'", con)
+            ' name and strPropID.
+            rec4.Open("select * from tbUnits where UName = '" & Replace(strBtnText, "'", "''") & "' and  PropID ='" & Replace(strPropID, "'", "''") & "'", con)
             ' Column 0 of the matching row is taken as the selected unit's ID. Any exception here
             ' or later skips all conversions and label updates and goes straight to the Finally
             ' block.

@@ -11,7 +11,7 @@ Partial Public Class frmFormulaDisp1
 	Private arrtxtValues As System.Array ' array containing the txt collection of values used by the calculation module
 	Private arrFieldValues As System.Array ' array containing the txt field values used by the calculation module
 	Private num As String
-	Private cv1 As String
+	Private strPropID As String
 	Private bytCntrIndex As String
 	''' <summary>
 	''' Each instance of this form creates its own parser.

@@ -8,7 +8,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub formdisd2()
         Dim lblid As String
-        Dim g0 As String
+        Dim ch As String
         flap11 = 1
         ' Any error lands in the Catch, which shows its message. This includes a missing tbMain
         ' row and CLng on a non-numeric token. The calculation form may already be showing with
@@ -39,8 +39,8 @@ Partial Public Class frmMain
             ' in slot 2, and ends with Z = 3. Text after the last comma is never stored, so the
             ' list must end with a comma.
             Do While charPos <= Len(Trim(strUnitsCSV))
-                g0 = Mid(strUnitsCSV, charPos, 1)
-                Select Case g0
+                ch = Mid(strUnitsCSV, charPos, 1)
+                Select Case ch
                     Case ","
                         ' "9999" reserves a slot without a unit lookup, which keeps later units
                         ' lined up with their positions.
@@ -67,8 +67,8 @@ Partial Public Class frmMain
             Loop
             ' The form is shown before its fields are set, so every label, box and visibility
             ' change below applies to a screen that is already open.
-            Dim xx As New frmFormulaDisp1
-            xx.Show()
+            Dim frmF As New frmFormulaDisp1
+            frmF.Show()
             rec3 = New InTheHand.AdoceNet.Recordset
             rec3.Open("Select * from tbMain where ID = '" & Replace(value, "'", "''") & "'", con)
             Dim bunit As Integer
@@ -78,9 +78,9 @@ Partial Public Class frmMain
             bunit = rec3.Fields(3).Value
             strformName = "b"
             lngColNo = 0
-            xx.lblTitle.Text = rec3.Fields(2).Value
+            frmF.lblTitle.Text = rec3.Fields(2).Value
 
-            xx.Label1.Text = rec3.Fields(2).Value
+            frmF.Label1.Text = rec3.Fields(2).Value
             ' x is 351 only when field 3 is 3 or less. Every larger value gives 117.
             If rec3.Fields(3).Value <= 3 Then
                 x = 351
@@ -93,78 +93,78 @@ Partial Public Class frmMain
             End If
             ' Every slot is hidden and emptied first. Only the slots the formula names are then
             ' turned back on, so no control keeps its designer state.
-            xx.txtValues1.Visible = False
-            xx.txtValues2.Visible = False
-            xx.txtValues3.Visible = False
-            xx.txtValues4.Visible = False
-            xx.txtValues5.Visible = False
-            xx.txtValues6.Visible = False
-            xx.txtValues7.Visible = False
-            xx.txtValues8.Visible = False
-            xx.lblValues1.Visible = False
-            xx.lblValues2.Visible = False
-            xx.lblValues3.Visible = False
-            xx.lblValues4.Visible = False
-            xx.lblValues5.Visible = False
-            xx.lblValues6.Visible = False
-            xx.lblValues7.Visible = False
-            xx.lblValues8.Visible = False
-            xx.txtValOP1.Visible = False
-            xx.txtValOP2.Visible = False
-            xx.txtValOP3.Visible = False
-            xx.txtValOP4.Visible = False
-            xx.txtValOP5.Visible = False
-            xx.txtValOP6.Visible = False
-            xx.txtValOP7.Visible = False
-            xx.txtValOP8.Visible = False
-            xx.bunit1.Visible = False
-            xx.bunit2.Visible = False
-            xx.bunit3.Visible = False
-            xx.bunit4.Visible = False
-            xx.bunit5.Visible = False
-            xx.bunit6.Visible = False
-            xx.bunit7.Visible = False
-            xx.bunit8.Visible = False
-            xx.lblValO1.Visible = False
-            xx.lblValO2.Visible = False
-            xx.lblValO3.Visible = False
-            xx.lblValO4.Visible = False
-            xx.lblValO5.Visible = False
-            xx.lblValO6.Visible = False
-            xx.lblValO7.Visible = False
-            xx.lblValO8.Visible = False
-            xx.txtValues1.Text = ""
-            xx.txtValues2.Text = ""
-            xx.txtValues3.Text = ""
-            xx.txtValues4.Text = ""
-            xx.txtValues5.Text = ""
-            xx.txtValues6.Text = ""
-            xx.txtValues7.Text = ""
-            xx.txtValues8.Text = ""
-            xx.txtValOP1.Text = ""
-            xx.txtValOP2.Text = ""
-            xx.txtValOP3.Text = ""
-            xx.txtValOP4.Text = ""
-            xx.txtValOP5.Text = ""
-            xx.txtValOP6.Text = ""
-            xx.txtValOP7.Text = ""
-            xx.txtValOP8.Text = ""
-            xx.lblValO1.Text = ""
-            xx.lblValO2.Text = ""
-            xx.lblValO3.Text = ""
-            xx.lblValO4.Text = ""
-            xx.lblValO5.Text = ""
-            xx.lblValO6.Text = ""
-            xx.lblValO7.Text = ""
-            xx.lblValO8.Text = ""
-            xx.lblValues1.Text = ""
-            xx.lblValues2.Text = ""
-            xx.lblValues3.Text = ""
-            xx.lblValues4.Text = ""
-            xx.lblValues5.Text = ""
-            xx.lblValues6.Text = ""
-            xx.lblValues7.Text = ""
-            xx.lblValues8.Text = ""
+            frmF.txtValues1.Visible = False
+            frmF.txtValues2.Visible = False
+            frmF.txtValues3.Visible = False
+            frmF.txtValues4.Visible = False
+            frmF.txtValues5.Visible = False
+            frmF.txtValues6.Visible = False
+            frmF.txtValues7.Visible = False
+            frmF.txtValues8.Visible = False
+            frmF.lblValues1.Visible = False
+            frmF.lblValues2.Visible = False
+            frmF.lblValues3.Visible = False
+            frmF.lblValues4.Visible = False
+            frmF.lblValues5.Visible = False
+            frmF.lblValues6.Visible = False
+            frmF.lblValues7.Visible = False
+            frmF.lblValues8.Visible = False
+            frmF.txtValOP1.Visible = False
+            frmF.txtValOP2.Visible = False
+            frmF.txtValOP3.Visible = False
+            frmF.txtValOP4.Visible = False
+            frmF.txtValOP5.Visible = False
+            frmF.txtValOP6.Visible = False
+            frmF.txtValOP7.Visible = False
+            frmF.txtValOP8.Visible = False
+            frmF.bunit1.Visible = False
+            frmF.bunit2.Visible = False
+            frmF.bunit3.Visible = False
+            frmF.bunit4.Visible = False
+            frmF.bunit5.Visible = False
+            frmF.bunit6.Visible = False
+            frmF.bunit7.Visible = False
+            frmF.bunit8.Visible = False
+            frmF.lblValO1.Visible = False
+            frmF.lblValO2.Visible = False
+            frmF.lblValO3.Visible = False
+            frmF.lblValO4.Visible = False
+            frmF.lblValO5.Visible = False
+            frmF.lblValO6.Visible = False
+            frmF.lblValO7.Visible = False
+            frmF.lblValO8.Visible = False
+            frmF.txtValues1.Text = ""
+            frmF.txtValues2.Text = ""
+            frmF.txtValues3.Text = ""
+            frmF.txtValues4.Text = ""
+            frmF.txtValues5.Text = ""
+            frmF.txtValues6.Text = ""
+            frmF.txtValues7.Text = ""
+            frmF.txtValues8.Text = ""
+            frmF.txtValOP1.Text = ""
+            frmF.txtValOP2.Text = ""
+            frmF.txtValOP3.Text = ""
+            frmF.txtValOP4.Text = ""
+            frmF.txtValOP5.Text = ""
+            frmF.txtValOP6.Text = ""
+            frmF.txtValOP7.Text = ""
+            frmF.txtValOP8.Text = ""
+            frmF.lblValO1.Text = ""
+            frmF.lblValO2.Text = ""
+            frmF.lblValO3.Text = ""
+            frmF.lblValO4.Text = ""
+            frmF.lblValO5.Text = ""
+            frmF.lblValO6.Text = ""
+            frmF.lblValO7.Text = ""
+            frmF.lblValO8.Text = ""
+            frmF.lblValues1.Text = ""
+            frmF.lblValues2.Text = ""
+            frmF.lblValues3.Text = ""
+            frmF.lblValues4.Text = ""
+            frmF.lblValues5.Text = ""
+            frmF.lblValues6.Text = ""
+            frmF.lblValues7.Text = ""
+            frmF.lblValues8.Text = ""
             I = 0
             ' A name of "0", or an empty one, marks an unused slot, which stays hidden. Input n is
             ' labelled with the unit in arrUnitName(n - 1).
@@ -173,89 +173,89 @@ Partial Public Class frmMain
                     ' A trimmed name of 26 to 49 characters gets a 28-pixel label. Shorter and
                     ' longer names keep the designer height.
                     If Len(Trim(CStr(rec3.Fields(5).Value))) > 25 And Len(Trim(CStr(rec3.Fields(5).Value))) < 50 Then
-                        xx.lblValues1.Height = 28
+                        frmF.lblValues1.Height = 28
                     End If
-                    xx.lblValues1.Text = rec3.Fields(5).Value & " (" & arrUnitName(0) & ")"
-                    xx.lblValues1.Visible = True
-                    xx.txtValues1.Visible = True
-                    xx.bunit1.Visible = True
+                    frmF.lblValues1.Text = rec3.Fields(5).Value & " (" & arrUnitName(0) & ")"
+                    frmF.lblValues1.Visible = True
+                    frmF.txtValues1.Visible = True
+                    frmF.bunit1.Visible = True
                 End If
             End If
             If rec3.Fields(6).Value.ToString <> "0" Then
                 If Not (rec3.Fields(6).Value.ToString = Nothing) And Not (rec3.Fields(6).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(6).Value))) > 25 And Len(Trim(CStr(rec3.Fields(6).Value))) < 50 Then
-                        xx.lblValues2.Height = 28
+                        frmF.lblValues2.Height = 28
                     End If
-                    xx.lblValues2.Text = rec3.Fields(6).Value & " (" & arrUnitName(1) & ")"
-                    xx.lblValues2.Visible = True
-                    xx.txtValues2.Visible = True
-                    xx.bunit2.Visible = True
+                    frmF.lblValues2.Text = rec3.Fields(6).Value & " (" & arrUnitName(1) & ")"
+                    frmF.lblValues2.Visible = True
+                    frmF.txtValues2.Visible = True
+                    frmF.bunit2.Visible = True
                 End If
             End If
             If rec3.Fields(7).Value.ToString <> "0" Then
                 If Not (rec3.Fields(7).Value.ToString = Nothing) And Not (rec3.Fields(7).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(7).Value))) > 25 And Len(Trim(CStr(rec3.Fields(7).Value))) < 50 Then
-                        xx.lblValues3.Height = 28
+                        frmF.lblValues3.Height = 28
                     End If
-                    xx.lblValues3.Text = rec3.Fields(7).Value & " (" & arrUnitName(2) & ")"
-                    xx.lblValues3.Visible = True
-                    xx.txtValues3.Visible = True
-                    xx.bunit3.Visible = True
+                    frmF.lblValues3.Text = rec3.Fields(7).Value & " (" & arrUnitName(2) & ")"
+                    frmF.lblValues3.Visible = True
+                    frmF.txtValues3.Visible = True
+                    frmF.bunit3.Visible = True
                 End If
             End If
             If rec3.Fields(8).Value.ToString <> "0" Then
                 If Not (rec3.Fields(8).Value.ToString = Nothing) And Not (rec3.Fields(8).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(8).Value))) > 25 And Len(Trim(CStr(rec3.Fields(8).Value))) < 50 Then
-                        xx.lblValues4.Height = 28
+                        frmF.lblValues4.Height = 28
                     End If
-                    xx.lblValues4.Text = rec3.Fields(8).Value & " (" & arrUnitName(3) & ")"
-                    xx.lblValues4.Visible = True
-                    xx.txtValues4.Visible = True
-                    xx.bunit4.Visible = True
+                    frmF.lblValues4.Text = rec3.Fields(8).Value & " (" & arrUnitName(3) & ")"
+                    frmF.lblValues4.Visible = True
+                    frmF.txtValues4.Visible = True
+                    frmF.bunit4.Visible = True
                 End If
             End If
             If rec3.Fields(9).Value.ToString <> "0" Then
                 If Not (rec3.Fields(9).Value.ToString = Nothing) And Not (rec3.Fields(9).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(9).Value))) > 25 And Len(Trim(CStr(rec3.Fields(9).Value))) < 50 Then
-                        xx.lblValues5.Height = 28
+                        frmF.lblValues5.Height = 28
                     End If
-                    xx.lblValues5.Text = rec3.Fields(9).Value & " (" & arrUnitName(4) & ")"
-                    xx.lblValues5.Visible = True
-                    xx.txtValues5.Visible = True
-                    xx.bunit5.Visible = True
+                    frmF.lblValues5.Text = rec3.Fields(9).Value & " (" & arrUnitName(4) & ")"
+                    frmF.lblValues5.Visible = True
+                    frmF.txtValues5.Visible = True
+                    frmF.bunit5.Visible = True
                 End If
             End If
             If rec3.Fields(10).Value.ToString <> "0" Then
                 If Not (rec3.Fields(10).Value.ToString = Nothing) And Not (rec3.Fields(10).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(10).Value))) > 25 And Len(Trim(CStr(rec3.Fields(10).Value))) < 50 Then
-                        xx.lblValues6.Height = 28
+                        frmF.lblValues6.Height = 28
                     End If
-                    xx.lblValues6.Text = rec3.Fields(10).Value & " (" & arrUnitName(5) & ")"
-                    xx.lblValues6.Visible = True
-                    xx.txtValues6.Visible = True
-                    xx.bunit6.Visible = True
+                    frmF.lblValues6.Text = rec3.Fields(10).Value & " (" & arrUnitName(5) & ")"
+                    frmF.lblValues6.Visible = True
+                    frmF.txtValues6.Visible = True
+                    frmF.bunit6.Visible = True
                 End If
             End If
             If rec3.Fields(11).Value.ToString <> "0" Then
                 If Not (rec3.Fields(11).Value.ToString = Nothing) And Not (rec3.Fields(11).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(11).Value))) > 25 And Len(Trim(CStr(rec3.Fields(11).Value))) < 50 Then
-                        xx.lblValues7.Height = 28
+                        frmF.lblValues7.Height = 28
                     End If
-                    xx.lblValues7.Text = rec3.Fields(11).Value & " (" & arrUnitName(6) & ")"
-                    xx.lblValues7.Visible = True
-                    xx.txtValues7.Visible = True
-                    xx.bunit7.Visible = True
+                    frmF.lblValues7.Text = rec3.Fields(11).Value & " (" & arrUnitName(6) & ")"
+                    frmF.lblValues7.Visible = True
+                    frmF.txtValues7.Visible = True
+                    frmF.bunit7.Visible = True
                 End If
             End If
             If rec3.Fields(12).Value.ToString <> "0" Then
                 If Not (rec3.Fields(12).Value.ToString = Nothing) And Not (rec3.Fields(12).Value.ToString = "0") Then
                     If Len(Trim(CStr(rec3.Fields(12).Value))) > 25 And Len(Trim(CStr(rec3.Fields(12).Value))) < 50 Then
-                        xx.lblValues8.Height = 28
+                        frmF.lblValues8.Height = 28
                     End If
-                    xx.lblValues8.Text = rec3.Fields(12).Value & " (" & arrUnitName(7) & ")"
-                    xx.lblValues8.Visible = True
-                    xx.txtValues8.Visible = True
-                    xx.bunit8.Visible = True
+                    frmF.lblValues8.Text = rec3.Fields(12).Value & " (" & arrUnitName(7) & ")"
+                    frmF.lblValues8.Visible = True
+                    frmF.txtValues8.Visible = True
+                    frmF.bunit8.Visible = True
                 End If
             End If
             '''''Result
@@ -263,58 +263,58 @@ Partial Public Class frmMain
                 If Not (rec3.Fields(21).Value.ToString = Nothing) And Not (rec3.Fields(21).Value.ToString = "0") Then
                     ' Result n takes arrUnitName(bunit + n - 1). Result rows show no bunit
                     ' control, unlike input rows.
-                    xx.lblValO1.Text = rec3.Fields(21).Value & " (" & arrUnitName(bunit) & ")"
-                    xx.lblValO1.Visible = True
-                    xx.txtValOP1.Visible = True
+                    frmF.lblValO1.Text = rec3.Fields(21).Value & " (" & arrUnitName(bunit) & ")"
+                    frmF.lblValO1.Visible = True
+                    frmF.txtValOP1.Visible = True
                 End If
             End If
             If rec3.Fields(22).Value.ToString <> "0" Then
                 If Not (rec3.Fields(22).Value.ToString = Nothing) And Not (rec3.Fields(22).Value.ToString = "0") Then
-                    xx.lblValO2.Text = rec3.Fields(22).Value & " (" & arrUnitName(bunit + 1) & ")"
-                    xx.lblValO2.Visible = True
-                    xx.txtValOP2.Visible = True
+                    frmF.lblValO2.Text = rec3.Fields(22).Value & " (" & arrUnitName(bunit + 1) & ")"
+                    frmF.lblValO2.Visible = True
+                    frmF.txtValOP2.Visible = True
                 End If
             End If
             If rec3.Fields(23).Value.ToString <> "0" Then
                 If Not (rec3.Fields(23).Value.ToString = Nothing) And Not (rec3.Fields(23).Value.ToString = "0") Then
-                    xx.lblValO3.Text = rec3.Fields(23).Value & " (" & arrUnitName(bunit + 2) & ")"
-                    xx.lblValO3.Visible = True
-                    xx.txtValOP3.Visible = True
+                    frmF.lblValO3.Text = rec3.Fields(23).Value & " (" & arrUnitName(bunit + 2) & ")"
+                    frmF.lblValO3.Visible = True
+                    frmF.txtValOP3.Visible = True
                 End If
             End If
             If rec3.Fields(24).Value.ToString <> "0" Then
                 If Not (rec3.Fields(24).Value.ToString = Nothing) And Not (rec3.Fields(24).Value.ToString = "0") Then
-                    xx.lblValO4.Text = rec3.Fields(24).Value & " (" & arrUnitName(bunit + 3) & ")"
-                    xx.lblValO4.Visible = True
-                    xx.txtValOP4.Visible = True
+                    frmF.lblValO4.Text = rec3.Fields(24).Value & " (" & arrUnitName(bunit + 3) & ")"
+                    frmF.lblValO4.Visible = True
+                    frmF.txtValOP4.Visible = True
                 End If
             End If
             If rec3.Fields(25).Value.ToString <> "0" Then
                 If Not (rec3.Fields(25).Value.ToString = Nothing) And Not (rec3.Fields(25).Value.ToString = "0") Then
-                    xx.lblValO5.Text = rec3.Fields(25).Value & " (" & arrUnitName(bunit + 4) & ")"
-                    xx.lblValO5.Visible = True
-                    xx.txtValOP5.Visible = True
+                    frmF.lblValO5.Text = rec3.Fields(25).Value & " (" & arrUnitName(bunit + 4) & ")"
+                    frmF.lblValO5.Visible = True
+                    frmF.txtValOP5.Visible = True
                 End If
             End If
             If rec3.Fields(26).Value.ToString <> "0" Then
                 If Not (rec3.Fields(26).Value.ToString = Nothing) And Not (rec3.Fields(26).Value.ToString = "0") Then
-                    xx.lblValO6.Text = rec3.Fields(26).Value & " (" & arrUnitName(bunit + 5) & ")"
-                    xx.lblValO6.Visible = True
-                    xx.txtValOP6.Visible = True
+                    frmF.lblValO6.Text = rec3.Fields(26).Value & " (" & arrUnitName(bunit + 5) & ")"
+                    frmF.lblValO6.Visible = True
+                    frmF.txtValOP6.Visible = True
                 End If
             End If
             If rec3.Fields(27).Value.ToString <> "0" Then
                 If Not (rec3.Fields(27).Value.ToString = Nothing) And Not (rec3.Fields(27).Value.ToString = "0") Then
-                    xx.lblValO7.Text = rec3.Fields(27).Value & " (" & arrUnitName(bunit + 6) & ")"
-                    xx.lblValO7.Visible = True
-                    xx.txtValOP7.Visible = True
+                    frmF.lblValO7.Text = rec3.Fields(27).Value & " (" & arrUnitName(bunit + 6) & ")"
+                    frmF.lblValO7.Visible = True
+                    frmF.txtValOP7.Visible = True
                 End If
             End If
             If rec3.Fields(28).Value.ToString <> "0" Then
                 If Not (rec3.Fields(28).Value.ToString = Nothing) And Not (rec3.Fields(28).Value.ToString = "0") Then
-                    xx.lblValO8.Text = rec3.Fields(28).Value & " (" & arrUnitName(bunit + 7) & ")"
-                    xx.lblValO8.Visible = True
-                    xx.txtValOP8.Visible = True
+                    frmF.lblValO8.Text = rec3.Fields(28).Value & " (" & arrUnitName(bunit + 7) & ")"
+                    frmF.lblValO8.Visible = True
+                    frmF.txtValOP8.Visible = True
                 End If
             End If
             rec1.Close()

@@ -40,7 +40,7 @@ Partial Public Class frmMain
             value = Nothing
             ' The selected title is cleared after every selection, so mainvalue must read it again
             ' from lblDisplay.
-            as2 = Nothing
+            selectedTitle = Nothing
 
         Catch
         End Try
@@ -108,13 +108,13 @@ Partial Public Class frmMain
         Catch ex As Exception
         End Try
 
-        as2 = Trim(Me.lblDisplay.Text)
+        selectedTitle = Trim(Me.lblDisplay.Text)
 
         If flap = 5 Then
             ' When flap is 5 the title is first looked up in tbConstMenu and only falls back to
             ' tbMain if no row matches. Single quotes are doubled so titles such as "Ohm's Law"
             ' stay inside the SQL string literal.
-            rec2.Open("select * from tbConstMenu where formtitle ='" & Replace(Trim(as2), "'", "''") & "'", con)
+            rec2.Open("select * from tbConstMenu where formtitle ='" & Replace(Trim(selectedTitle), "'", "''") & "'", con)
 
             If rec2.BOF = False And rec2.EOF = False Then
                 value = rec2.Fields(0).Value
@@ -127,13 +127,13 @@ Partial Public Class frmMain
                 End Try
 
 
-                rec2.Open("select * from tbMain where Title ='" & Replace(Trim(as2), "'", "''") & "'", con)
+                rec2.Open("select * from tbMain where Title ='" & Replace(Trim(selectedTitle), "'", "''") & "'", con)
                 If Not rec2.EOF Then value = rec2.Fields(0).Value
                 rec2.Close()
             End If
 
         Else
-            rec2.Open("select * from tbMain where Title ='" & Replace(Trim(as2), "'", "''") & "'", con)
+            rec2.Open("select * from tbMain where Title ='" & Replace(Trim(selectedTitle), "'", "''") & "'", con)
             If Not rec2.EOF Then value = rec2.Fields(0).Value
             rec2.Close()
         End If

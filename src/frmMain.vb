@@ -6,7 +6,7 @@ Partial Public Class frmMain
     Public flap11 As String = 0
     Dim flap As String
     Dim mvarprop As String
-    Dim as2 As String
+    Dim selectedTitle As String
 
     Public Sub New()
         MyBase.New()
