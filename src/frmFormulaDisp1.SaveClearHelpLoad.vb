@@ -20,13 +20,13 @@ Partial Public Class frmFormulaDisp1
             ' Field 3 holds the number of inputs, field 4 the number of outputs and field 2 the
             ' formula title that heads the report and names the file.
             nVals = rec4.Fields(3).Value
-            Dim vml As Object
+            Dim lastSlot As Object
             Dim strrec As Object
             ' Slots are title, CR, "Inputs", CR, the inputs, CR, "Outputs", CR, one empty slot,
             ' then the outputs. With 2 inputs and 3 outputs this is 2 + 3 + 7 = 12, and ReDim
             ' gives indexes 0 to 12.
-            vml = CInt(rec4.Fields(3).Value) + CInt(rec4.Fields(4).Value) + 7
-            ReDim str(vml)
+            lastSlot = CInt(rec4.Fields(3).Value) + CInt(rec4.Fields(4).Value) + 7
+            ReDim str(lastSlot)
             str(0) = rec4.Fields(2).Value
             str(1) = Chr(13)
             str(2) = "Inputs"
@@ -92,7 +92,7 @@ Partial Public Class frmFormulaDisp1
             ' nVals is reused for the output count. The input count is no longer needed, because
             ' count1 already holds the offset.
             nVals = rec4.Fields(4).Value
-            ' The last output lands at count1 + outputs, which equals vml, so the filled output
+            ' The last output lands at count1 + outputs, which equals lastSlot, so the filled output
             ' lines end exactly at the top of the array.
             Select Case nVals
                 Case 1
@@ -147,9 +147,9 @@ Partial Public Class frmFormulaDisp1
             ' The True argument opens in append mode, so a repeated name adds a new report to the
             ' end of the existing file rather than replacing it.
             sw = New StreamWriter("\My Documents\" & strrec & ".txt", True)
-            ' The loop runs to vml inclusive so the last output slot is written, and every
+            ' The loop runs to lastSlot inclusive so the last output slot is written, and every
             ' unfilled slot becomes an empty line.
-            For i = 0 To vml
+            For i = 0 To lastSlot
                 sw.WriteLine(str(i))
             Next
             MsgBox("File Saved As \My Documents\" + strrec + ".txt", MsgBoxStyle.Information, "EngCalc- CYVELOR Tech")

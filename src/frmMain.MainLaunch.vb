@@ -14,7 +14,7 @@ Partial Public Class frmMain
         ' Every failure, from a missing record to a missing column, lands in the empty Catch. The
         ' click then stops with no message, and any window already shown stays open.
         Try
-            Dim strlauch1 As String
+            Dim strLaunchType As String
             Dim strdeftab, strtabname1 As String
             Dim strloopvar1 As String
             Dim formc3, formc As FrmConstperiodic
@@ -53,8 +53,8 @@ Partial Public Class frmMain
                     ' Option Compare Binary. "p" opens a table window chosen by table name, "v"
                     ' opens the multi-value window, and any other value opens nothing. Field 4
                     ' names the data table.
-                    strlauch1 = rec4.Fields(7).Value
-                    If strlauch1 = "p" Then
+                    strLaunchType = rec4.Fields(7).Value
+                    If strLaunchType = "p" Then
 
                         formc = New FrmConstperiodic
                         ' Stored in registry before any window below is created.
@@ -633,7 +633,7 @@ Partial Public Class frmMain
                             form1.Show()
                         End If
 
-                    ElseIf strlauch1 = "v" Then
+                    ElseIf strLaunchType = "v" Then
 
                         'For multiple values
                         Dim form2 As New FrmMultiValues

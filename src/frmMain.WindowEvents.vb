@@ -12,9 +12,9 @@ Partial Public Class frmMain
         ' Set before showing frmMxCalc; Activated resets it to "0".
         flap11 = 1
 
-        Dim frmpm As New frmMxCalc
+        Dim frmMx As New frmMxCalc
 
-        frmpm.Show()
+        frmMx.Show()
 
     End Sub
 

@@ -180,12 +180,12 @@ Public Class frmNew
         Label1.Text = "Factor"
         cbUnit.Text = "Select Base Unit"
 
-        Dim oComm18 As New InTheHand.Data.Adoce.AdoceDataAdapter( _
+        Dim adptCategory As New InTheHand.Data.Adoce.AdoceDataAdapter( _
         "select * from tbProperty ", con1)
         ' Combo lists are read through con1 and a data adapter, while the adds go through con and
         ' recordsets.
         Dim CategoryDataSet As New DataSet("tbl_Category")
-        oComm18.Fill(CategoryDataSet, "tbl_Category")
+        adptCategory.Fill(CategoryDataSet, "tbl_Category")
         ' The members are set before the data source, so the first property's selection already
         ' reads its PropId and lists its base units.
         cbProperty.DisplayMember = "TypeName"
