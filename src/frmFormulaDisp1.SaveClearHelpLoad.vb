@@ -28,63 +28,63 @@ Partial Public Class frmFormulaDisp1
             lastSlot = CInt(rec4.Fields(3).Value) + CInt(rec4.Fields(4).Value) + 7
             ReDim str(lastSlot)
             str(0) = rec4.Fields(2).Value
-            str(1) = Chr(13)
+            str(1) = vbCr
             str(2) = "Inputs"
-            str(3) = Chr(13)
+            str(3) = vbCr
             ' A count of 0 or above 8 matches no filled case, so those slots stay Nothing and are
             ' written as blank lines.
             Select Case nVals
                 Case 0
                 Case 1
-                    str(4) = lblValues1.Text & " = " & txtValues1.Text & Chr(13)
+                    str(4) = lblValues1.Text & " = " & txtValues1.Text & vbCr
                 Case 2
-                    str(4) = lblValues1.Text & " = " & txtValues1.Text & Chr(13)
-                    str(5) = lblValues2.Text & " = " & txtValues2.Text & Chr(13)
+                    str(4) = lblValues1.Text & " = " & txtValues1.Text & vbCr
+                    str(5) = lblValues2.Text & " = " & txtValues2.Text & vbCr
                 Case 3
-                    str(4) = lblValues1.Text & " = " & txtValues1.Text & Chr(13)
-                    str(5) = lblValues2.Text & " = " & txtValues2.Text & Chr(13)
-                    str(6) = lblValues3.Text & " = " & txtValues3.Text & Chr(13)
+                    str(4) = lblValues1.Text & " = " & txtValues1.Text & vbCr
+                    str(5) = lblValues2.Text & " = " & txtValues2.Text & vbCr
+                    str(6) = lblValues3.Text & " = " & txtValues3.Text & vbCr
                 Case 4
-                    str(4) = lblValues1.Text & " = " & txtValues1.Text & Chr(13)
-                    str(5) = lblValues2.Text & " = " & txtValues2.Text & Chr(13)
-                    str(6) = lblValues3.Text & " = " & txtValues3.Text & Chr(13)
-                    str(7) = lblValues4.Text & " = " & txtValues4.Text & Chr(13)
+                    str(4) = lblValues1.Text & " = " & txtValues1.Text & vbCr
+                    str(5) = lblValues2.Text & " = " & txtValues2.Text & vbCr
+                    str(6) = lblValues3.Text & " = " & txtValues3.Text & vbCr
+                    str(7) = lblValues4.Text & " = " & txtValues4.Text & vbCr
                 Case 5
-                    str(4) = lblValues1.Text & " = " & txtValues1.Text & Chr(13)
-                    str(5) = lblValues2.Text & " = " & txtValues2.Text & Chr(13)
-                    str(6) = lblValues3.Text & " = " & txtValues3.Text & Chr(13)
-                    str(7) = lblValues4.Text & " = " & txtValues4.Text & Chr(13)
-                    str(8) = lblValues5.Text & " = " & txtValues5.Text & Chr(13)
+                    str(4) = lblValues1.Text & " = " & txtValues1.Text & vbCr
+                    str(5) = lblValues2.Text & " = " & txtValues2.Text & vbCr
+                    str(6) = lblValues3.Text & " = " & txtValues3.Text & vbCr
+                    str(7) = lblValues4.Text & " = " & txtValues4.Text & vbCr
+                    str(8) = lblValues5.Text & " = " & txtValues5.Text & vbCr
                 Case 6
-                    str(4) = lblValues1.Text & " = " & txtValues1.Text & Chr(13)
-                    str(5) = lblValues2.Text & " = " & txtValues2.Text & Chr(13)
-                    str(6) = lblValues3.Text & " = " & txtValues3.Text & Chr(13)
-                    str(7) = lblValues4.Text & " = " & txtValues4.Text & Chr(13)
-                    str(8) = lblValues5.Text & " = " & txtValues5.Text & Chr(13)
-                    str(9) = lblValues6.Text & " = " & txtValues6.Text & Chr(13)
+                    str(4) = lblValues1.Text & " = " & txtValues1.Text & vbCr
+                    str(5) = lblValues2.Text & " = " & txtValues2.Text & vbCr
+                    str(6) = lblValues3.Text & " = " & txtValues3.Text & vbCr
+                    str(7) = lblValues4.Text & " = " & txtValues4.Text & vbCr
+                    str(8) = lblValues5.Text & " = " & txtValues5.Text & vbCr
+                    str(9) = lblValues6.Text & " = " & txtValues6.Text & vbCr
                 Case 7
-                    str(4) = lblValues1.Text & " = " & txtValues1.Text & Chr(13)
-                    str(5) = lblValues2.Text & " = " & txtValues2.Text & Chr(13)
-                    str(6) = lblValues3.Text & " = " & txtValues3.Text & Chr(13)
-                    str(7) = lblValues4.Text & " = " & txtValues4.Text & Chr(13)
-                    str(8) = lblValues5.Text & " = " & txtValues5.Text & Chr(13)
-                    str(9) = lblValues6.Text & " = " & txtValues6.Text & Chr(13)
-                    str(10) = lblValues7.Text & " = " & txtValues7.Text & Chr(13)
+                    str(4) = lblValues1.Text & " = " & txtValues1.Text & vbCr
+                    str(5) = lblValues2.Text & " = " & txtValues2.Text & vbCr
+                    str(6) = lblValues3.Text & " = " & txtValues3.Text & vbCr
+                    str(7) = lblValues4.Text & " = " & txtValues4.Text & vbCr
+                    str(8) = lblValues5.Text & " = " & txtValues5.Text & vbCr
+                    str(9) = lblValues6.Text & " = " & txtValues6.Text & vbCr
+                    str(10) = lblValues7.Text & " = " & txtValues7.Text & vbCr
                 Case 8
-                    str(4) = lblValues1.Text & " = " & txtValues1.Text & Chr(13)
-                    str(5) = lblValues2.Text & " = " & txtValues2.Text & Chr(13)
-                    str(6) = lblValues3.Text & " = " & txtValues3.Text & Chr(13)
-                    str(7) = lblValues4.Text & " = " & txtValues4.Text & Chr(13)
-                    str(8) = lblValues5.Text & " = " & txtValues5.Text & Chr(13)
-                    str(9) = lblValues6.Text & " = " & txtValues6.Text & Chr(13)
-                    str(10) = lblValues7.Text & " = " & txtValues7.Text & Chr(13)
-                    str(11) = lblValues8.Text & " = " & txtValues8.Text & Chr(13)
+                    str(4) = lblValues1.Text & " = " & txtValues1.Text & vbCr
+                    str(5) = lblValues2.Text & " = " & txtValues2.Text & vbCr
+                    str(6) = lblValues3.Text & " = " & txtValues3.Text & vbCr
+                    str(7) = lblValues4.Text & " = " & txtValues4.Text & vbCr
+                    str(8) = lblValues5.Text & " = " & txtValues5.Text & vbCr
+                    str(9) = lblValues6.Text & " = " & txtValues6.Text & vbCr
+                    str(10) = lblValues7.Text & " = " & txtValues7.Text & vbCr
+                    str(11) = lblValues8.Text & " = " & txtValues8.Text & vbCr
             End Select
             ' These indexes follow the last input line, so they move with the input count. With 2
             ' inputs, the inputs sit at 4 and 5 and these lines at 6, 7 and 8.
-            str(nVals + 4) = Chr(13)
+            str(nVals + 4) = vbCr
             str(nVals + 5) = "Outputs"
-            str(nVals + 6) = Chr(13)
+            str(nVals + 6) = vbCr
             Dim count1 As Object
             ' Index nVals + 7 is never assigned, so one blank line always comes before the first
             ' output at count1 + 1. With 2 inputs, count1 is 9 and the outputs start at 10.
@@ -96,49 +96,49 @@ Partial Public Class frmFormulaDisp1
             ' lines end exactly at the top of the array.
             Select Case nVals
                 Case 1
-                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & Chr(13)
+                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & vbCr
                 Case 2
-                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & Chr(13)
-                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & Chr(13)
+                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & vbCr
+                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & vbCr
                 Case 3
-                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & Chr(13)
-                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & Chr(13)
-                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & Chr(13)
+                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & vbCr
+                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & vbCr
+                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & vbCr
                 Case 4
-                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & Chr(13)
-                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & Chr(13)
-                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & Chr(13)
-                    str(count1 + 4) = lblValO4.Text & " = " & txtValOP4.Text & Chr(13)
+                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & vbCr
+                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & vbCr
+                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & vbCr
+                    str(count1 + 4) = lblValO4.Text & " = " & txtValOP4.Text & vbCr
                 Case 5
-                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & Chr(13)
-                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & Chr(13)
-                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & Chr(13)
-                    str(count1 + 4) = lblValO4.Text & " = " & txtValOP4.Text & Chr(13)
-                    str(count1 + 5) = lblValO5.Text & " = " & txtValOP5.Text & Chr(13)
+                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & vbCr
+                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & vbCr
+                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & vbCr
+                    str(count1 + 4) = lblValO4.Text & " = " & txtValOP4.Text & vbCr
+                    str(count1 + 5) = lblValO5.Text & " = " & txtValOP5.Text & vbCr
                 Case 6
-                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & Chr(13)
-                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & Chr(13)
-                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & Chr(13)
-                    str(count1 + 4) = lblValO4.Text & " = " & txtValOP4.Text & Chr(13)
-                    str(count1 + 5) = lblValO5.Text & " = " & txtValOP5.Text & Chr(13)
-                    str(count1 + 6) = lblValO6.Text & " = " & txtValOP6.Text & Chr(13)
+                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & vbCr
+                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & vbCr
+                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & vbCr
+                    str(count1 + 4) = lblValO4.Text & " = " & txtValOP4.Text & vbCr
+                    str(count1 + 5) = lblValO5.Text & " = " & txtValOP5.Text & vbCr
+                    str(count1 + 6) = lblValO6.Text & " = " & txtValOP6.Text & vbCr
                 Case 7
-                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & Chr(13)
-                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & Chr(13)
-                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & Chr(13)
-                    str(count1 + 4) = lblValO4.Text & " = " & txtValOP4.Text & Chr(13)
-                    str(count1 + 5) = lblValO5.Text & " = " & txtValOP5.Text & Chr(13)
-                    str(count1 + 6) = lblValO6.Text & " = " & txtValOP6.Text & Chr(13)
-                    str(count1 + 7) = lblValO7.Text & " = " & txtValOP7.Text & Chr(13)
+                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & vbCr
+                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & vbCr
+                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & vbCr
+                    str(count1 + 4) = lblValO4.Text & " = " & txtValOP4.Text & vbCr
+                    str(count1 + 5) = lblValO5.Text & " = " & txtValOP5.Text & vbCr
+                    str(count1 + 6) = lblValO6.Text & " = " & txtValOP6.Text & vbCr
+                    str(count1 + 7) = lblValO7.Text & " = " & txtValOP7.Text & vbCr
                 Case 8
-                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & Chr(13)
-                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & Chr(13)
-                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & Chr(13)
-                    str(count1 + 4) = lblValO4.Text & " = " & txtValOP4.Text & Chr(13)
-                    str(count1 + 5) = lblValO5.Text & " = " & txtValOP5.Text & Chr(13)
-                    str(count1 + 6) = lblValO6.Text & " = " & txtValOP6.Text & Chr(13)
-                    str(count1 + 7) = lblValO7.Text & " = " & txtValOP7.Text & Chr(13)
-                    str(count1 + 8) = lblValO8.Text & " = " & txtValOP8.Text & Chr(13)
+                    str(count1 + 1) = lblValO1.Text & " = " & txtValOP1.Text & vbCr
+                    str(count1 + 2) = lblValO2.Text & " = " & txtValOP2.Text & vbCr
+                    str(count1 + 3) = lblValO3.Text & " = " & txtValOP3.Text & vbCr
+                    str(count1 + 4) = lblValO4.Text & " = " & txtValOP4.Text & vbCr
+                    str(count1 + 5) = lblValO5.Text & " = " & txtValOP5.Text & vbCr
+                    str(count1 + 6) = lblValO6.Text & " = " & txtValOP6.Text & vbCr
+                    str(count1 + 7) = lblValO7.Text & " = " & txtValOP7.Text & vbCr
+                    str(count1 + 8) = lblValO8.Text & " = " & txtValOP8.Text & vbCr
             End Select
             ' The title gets the current seconds, 0 to 59, appended. Saves of the same formula in
             ' different minutes but the same second therefore produce the same file name.
